@@ -1,0 +1,799 @@
+Imports System.IO
+
+Partial Public Class frmPrincipal
+   Inherits System.Windows.Forms.Form
+
+   ''' <summary>
+   ''' Reads every quantity whose checkbox is ticked using command 5. Two-byte quantities take two
+   ''' requests.
+   ''' </summary>
+   Sub InterrogarMF()
+
+      Dim VectorTransmision As Byte()
+      Dim Respuesta As ModComunicaciones.TramaRecibida
+      Dim mvarEntera As Int64
+      Dim mvarDecimal As Double
+
+      Try
+
+         ' The buttons stay disabled while the port is in use. The Catch re-enables them as well.
+         Call HabilitarBotones(False)
+
+         ' ReDim(7) gives 8 bytes: "MF", master, slave, command, parameter and value. Byte 7 stays
+         ' 0.
+         ReDim VectorTransmision(7)
+         VectorTransmision(0) = 77 'M
+         VectorTransmision(1) = 70 'F
+         VectorTransmision(2) = 0 'direccion del maestro
+         VectorTransmision(3) = 0 'direccion del esclavo
+         VectorTransmision(4) = 5 'comando de solicitud de parámetros
+         VectorTransmision(5) = 0 'parametro de solicitud
+         VectorTransmision(6) = 0
+
+         Call ConectarCom()
+
+         If _CheckInterrogar_0.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 0 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            ' Values are two bytes, high byte first. The high byte must be multiplied by 256
+            ' before the low byte is added. Example: 1 and 50 give 306, and 306 / 26.14468085
+            ' shows as 11.70.
+            mvarDecimal *= 256
+            VectorTransmision(5) = 1 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal /= 26.14468085
+            ' The "fixed" format shows two decimals.
+            Me.txtVTensionBateria.Text = Format$(mvarDecimal, "fixed")
+         End If
+
+         If Me._CheckInterrogar_1.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 2 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal *= 256
+            VectorTransmision(5) = 3 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal /= FactorCorrienteCoronaLedMF12
+            Me.txtVCorrienteLeds.Text = Format$(mvarDecimal, "fixed")
+         End If
+
+         If Me._CheckInterrogar_2.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 4 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal *= 256
+            VectorTransmision(5) = 5 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal += CDbl(Respuesta.Dato)
+            ' Example: bytes 3 and 232 give 1000, and 1000 / 166.6666667 shows as 6.00.
+            mvarDecimal /= 166.6666667
+            Me.txtVCorrientePanel.Text = Format$(mvarDecimal, "fixed")
+         End If
+
+         If Me._CheckInterrogar_3.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 6 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            Select Case Respuesta.Dato
+               Case 0
+                  Me.txtVFaseBateria.Text = mvarCadenasRecursos(225)
+               Case 1
+                  Me.txtVFaseBateria.Text = mvarCadenasRecursos(226)
+               Case 2
+                  Me.txtVFaseBateria.Text = mvarCadenasRecursos(227)
+               Case Else
+                  Me.txtVFaseBateria.Text = mvarCadenasRecursos(228)
+            End Select
+         End If
+
+         If Me._CheckInterrogar_4.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 7 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarEntera = CLng(Respuesta.Dato)
+            ' Byte values above 128 are sign and magnitude: 133 gives -5, 128 gives 0, and 0 to
+            ' 127 are shown unchanged. The same rule is used for parameters 8 and 9.
+            Select Case mvarEntera
+               Case Is > 128
+                  mvarEntera -= 128
+                  mvarEntera = -mvarEntera
+                  Me.txtVFormula1.Text = Format$(mvarEntera, "####0")
+               Case 128
+                  mvarEntera = 0
+            End Select
+            Me.txtVFormula1.Text = Format$(mvarEntera, "####0")
+         End If
+
+
+         If Me._CheckInterrogar_5.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 8 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarEntera = CLng(Respuesta.Dato)
+            Select Case mvarEntera
+               Case Is > 128
+                  mvarEntera -= 128
+                  mvarEntera = -mvarEntera
+               Case 128
+                  mvarEntera = 0
+            End Select
+            Me.txtVFormula2.Text = Format$(mvarEntera, "####0")
+         End If
+
+         If Me._CheckInterrogar_6.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 9 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarEntera = CLng(Respuesta.Dato)
+            VectorTransmision(5) = CByte(12)
+            Select Case mvarEntera
+               Case Is > 128
+                  mvarEntera -= 128
+                  mvarEntera = -mvarEntera
+               Case 128
+                  mvarEntera = 0
+            End Select
+            Me.txtVFormula3.Text = Format$(mvarEntera, "####0")
+         End If
+
+         If Me._CheckInterrogar_7.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 10 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            ' The device value is shown as 100 minus itself, so 30 is shown as 70.
+            Me.txtVPWMBateria.Text = Format$((100 - mvarDecimal), "#####0")
+         End If
+
+
+         If Me._CheckInterrogar_8.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 11 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal *= 256
+            VectorTransmision(5) = 12 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal += CDbl(Respuesta.Dato)
+            Me.txtVFaseAbsorcion.Text = Format$(mvarDecimal, "#####0")
+         End If
+
+
+         If Me._CheckInterrogar_9.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 13 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            Me.txtVTemperatura.Text = Format$(mvarDecimal, "#####0")
+         End If
+
+
+         If Me._CheckInterrogar_10.CheckState = CheckState.Checked Then
+            ' Parameter 14 is not read. The requests jump from 13 to 15.
+            VectorTransmision(5) = 15 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal *= 256
+            VectorTransmision(5) = 16 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal /= FactorCorrienteCoronaLedMF12
+            Me.txtVCorrienteLed.Text = Format$(mvarDecimal, "fixed")
+         End If
+
+         If Me._CheckInterrogar_11.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 17 'Minutos de hibernacion alta y baja
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal *= 256
+            VectorTransmision(5) = 18 'parametro de solicitud
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal += CDbl(Respuesta.Dato)
+            Me.txtVMinutosHibernacion.Text = Format$(mvarDecimal, "#####0")
+         End If
+
+         If Me._CheckInterrogar_12.CheckState = CheckState.Checked Then
+            VectorTransmision(5) = 22 'pwm aplicado
+            Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+            mvarDecimal = CDbl(Respuesta.Dato)
+            Me.txtVPWMAplicado.Text = Format$(mvarDecimal, "##0")
+         End If
+
+         Call DesconectarCom()
+
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(7)
+
+         Call HabilitarBotones(True)
+
+
+      Catch ex As Exception
+         ' An exception abandons the remaining checkboxes. Fields already filled keep their new
+         ' values.
+         Call HabilitarBotones(True)
+         Call DesconectarCom()
+         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
+      End Try
+
+
+   End Sub
+
+   Private Sub btnIniciarMF12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      Dim VectorTransmision As Byte()
+      Dim RespuestaRecibida As ModComunicaciones.TramaRecibida
+      Dim I As Integer
+      Try
+         ReDim VectorTransmision(7)
+         VectorTransmision(0) = 77 'M
+         VectorTransmision(1) = 70 'F
+         VectorTransmision(2) = 0 'direccion del maestro
+         VectorTransmision(3) = 0 'direccion del esclavo
+         VectorTransmision(4) = 2 'comando de solicitud de parámetros
+         VectorTransmision(5) = 0 'parametro de solicitud
+         VectorTransmision(6) = 0
+
+         Call HabilitarBotones(False)
+
+         Call ConectarCom()
+
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(229)
+         ' Command 2 is sent for parameter indices 0 to 246, which is 247 frames. It stops at the
+         ' first reply whose result is not 6.
+         For I = 0 To 246
+            VectorTransmision(5) = CByte(I)
+            VectorTransmision(6) = CByte(0)
+
+            RespuestaRecibida = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
+
+            ' A result of 6 is the acknowledgement code used throughout this form.
+            If RespuestaRecibida.Resultado <> 6 Then
+               lblEstadoComunicaciones.Text = mvarCadenasRecursos(230) & CStr(I)
+               Beep()
+               ' The pause keeps the failing index visible for a second. Message 231 then replaces
+               ' it whether or not the loop stopped early.
+               System.Threading.Thread.Sleep(1000)
+               Exit For
+            Else
+               lblEstadoComunicaciones.Text = CStr(I)
+            End If
+         Next
+
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(231)
+
+         Call HabilitarBotones(True)
+
+         Call DesconectarCom()
+
+
+      Catch ex As Exception
+         Call HabilitarBotones(True)
+         Call DesconectarCom()
+         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
+      End Try
+
+   End Sub
+
+   Private Sub CEditarRitmos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      Call frmPautas.ShowDialog()
+   End Sub
+
+   Private Sub btnTransmitirUsuario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      frmPautas.AbrirPautasUsuario()
+      frmPautas.EscribirPautasUsuario()
+   End Sub
+
+   Private Sub btnFirmware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      Call GrabaMicro()
+   End Sub
+
+   ''' <summary>
+   ''' Uploads a firmware file. It sends a header with a check byte, then the data in 128-byte
+   ''' blocks, waiting for a one-byte reply after each block.
+   ''' </summary>
+   Sub GrabaMicro()
+
+      Dim I As Integer
+      Dim Dato As Byte
+      Dim DatoRecibido As Byte
+      Dim DireccionInicio As Long
+      Dim Ruta As String
+      Dim StrRespuesta As String
+      Dim Bloque As Integer
+      Dim Bloques As Integer
+      Dim LongitudBloque As Integer
+      Dim RestoHasta128 As Integer
+      Dim LongitudPrograma As Long
+      Dim Descartados As Integer
+      Dim Reintentos As Integer
+      Dim VectorRecepcion As Byte()
+      Dim DatoRecepcion As Byte
+      Dim Word0 As Byte
+      Dim Word1 As Byte
+
+      Dim FicheroProgramaDescarga As System.IO.FileStream
+
+      Try
+
+         VectorRecepcion = Nothing
+
+         LongitudPrograma = CLng(&H8000)
+
+         DireccionInicio = 0
+         LongitudBloque = 128
+         ' The start address is split into whole 128-byte blocks and a remainder. For example, 300
+         ' gives 2 blocks and 44 remaining bytes.
+         Bloques = CInt(DireccionInicio / LongitudBloque)
+         RestoHasta128 = CInt(DireccionInicio - Bloques * LongitudBloque)
+         Reintentos = 3
+         Descartados = 3
+         ofdAbrir.ShowDialog()
+         Ruta = ofdAbrir.FileName
+         ' A cancelled dialog leaves FileName empty, so the method returns before the port is
+         ' touched.
+         If Ruta = "" Then Exit Sub
+
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(232)
+         Call HabilitarBotones(False)
+
+         ' DtrEnable is set before ConectarCom, so DTR is asserted as soon as the port opens.
+         comActivo.DtrEnable = True
+         Call ConectarCom()
+
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(233)
+         System.Threading.Thread.Sleep(500)
+         ' The buffer is cleared after the 500 ms pause. Only bytes arriving after that count
+         ' toward the four awaited.
+         comActivo.DiscardInBuffer()
+         ' This waits with no time limit. DoEvents keeps the form responsive while it spins.
+         Do
+            Call My.Application.DoEvents()
+         Loop Until comActivo.BytesToRead >= 4
+
+         ' The extra 100 ms lets the rest of the reply arrive before everything waiting is read at
+         ' once.
+         System.Threading.Thread.Sleep(100)
+         Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
+         Me.lblEstadoComunicaciones.Text = UBound(VectorRecepcion) & "=> "
+         StrRespuesta = ""
+         For I = 0 To UBound(VectorRecepcion)
+            Me.lblEstadoComunicaciones.Text = Me.lblEstadoComunicaciones.Text & VectorRecepcion(I) & "-"
+            StrRespuesta = VectorRecepcion(I) & VectorRecepcion(I)
+         Next
+
+
+         If InStr(StrRespuesta, "MF") = 0 Then Exit Sub
+
+         Word0 = CByte(InStr("FM", StrRespuesta) + 2)
+         Word1 = CByte(InStr("FM", StrRespuesta) + 3)
+
+         Call My.Application.DoEvents()
+         ' The header is eight identifier bytes, three length bytes and three start address bytes.
+         ' Each is folded by XOR into Dato, which starts at 255, and the result is sent last as
+         ' the check byte.
+         Dato = 255
+         DatoRecibido = CByte("T")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("E")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("C")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("N")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("O")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("S")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("E")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte("L")
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         ' The length goes out as three bytes, high byte first. 32768 (&H8000) is sent as 0, 128,
+         ' 0.
+         DatoRecibido = CByte((LongitudPrograma And 16711680) \ 65536)
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte((LongitudPrograma And 65280) \ 256)
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte(LongitudPrograma And 255)
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte((DireccionInicio And 16711680) \ 65536)
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte((DireccionInicio And 65280) \ 256)
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         DatoRecibido = CByte(DireccionInicio And 255)
+         Dato = Dato Xor DatoRecibido
+         comActivo.Write(CStr(DatoRecibido))
+
+         comActivo.Write(CStr(Dato))
+
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(234)
+
+         Do
+            Call My.Application.DoEvents()
+         Loop Until comActivo.BytesToRead >= 1
+
+         Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
+
+         DatoRecepcion = VectorRecepcion(0)
+
+         ' The replies are ASCII control codes: 6 accepts, 18 repeats the block and 21 restarts
+         ' from the first block.
+         Select Case CInt(DatoRecepcion)
+
+            Case 6
+               lblEstadoComunicaciones.Text = mvarCadenasRecursos(235) & Ruta
+               FicheroProgramaDescarga = New System.IO.FileStream(Ruta, FileMode.Open, FileAccess.Read)
+
+               ' The check byte starts at 255 and is never reset between blocks. Each check byte
+               ' therefore covers every data byte sent since this point, not only its own block.
+               Dato = 255
+
+               For Bloque = 1 To Bloques
+                  comActivo.Write(CStr(LongitudBloque))
+                  For I = 1 To LongitudBloque
+                     DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
+                     comActivo.Write(CStr(DatoRecibido))
+                     Dato = Dato Xor DatoRecibido
+                     Call System.Threading.Thread.Sleep(1)
+                  Next
+
+                  comActivo.Write(CStr(Dato))
+                  ' Anything received before the check byte is dropped, so the next byte read is
+                  ' the reply to this block.
+                  comActivo.DiscardInBuffer()
+                  Call System.Threading.Thread.Sleep(10)
+                  lblEstadoComunicaciones.Text = mvarCadenasRecursos(236) & CStr(Bloque)
+
+                  Do
+                     Call My.Application.DoEvents()
+                  Loop Until comActivo.BytesToRead >= 1
+                  Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
+                  DatoRecepcion = VectorRecepcion(0)
+
+                  Select Case CInt(DatoRecepcion)
+
+                     Case 6
+
+                     Case 18
+                        ' Lowering Bloque before Next sends the same block again. Descartados is
+                        ' never reset, so three such repeats are allowed across the whole upload,
+                        ' not three per block.
+                        Bloque -= 1
+                        Descartados -= 1
+                        If Descartados = 0 Then
+                           lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
+                           Exit Sub
+                        End If
+
+                     Case 21
+                        ' Setting Bloque to 0 makes Next restart at block 1. Reintentos is shared
+                        ' by the whole upload, so at most three restarts are allowed.
+                        Bloque = 0
+                        Reintentos -= 1
+                        If Reintentos = 0 Then
+                           lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
+                           Exit Sub
+                        End If
+                  End Select
+
+               Next
+
+               ' The remainder goes out as one final short block with its own length byte and
+               ' check byte. Its reply is handled with the same codes as a full block.
+               comActivo.Write(CStr(RestoHasta128))
+               For I = 1 To RestoHasta128
+                  DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
+                  comActivo.Write(CStr(DatoRecibido))
+                  Dato = Dato Xor DatoRecibido
+                  Call System.Threading.Thread.Sleep(1)
+               Next
+
+               comActivo.Write(CStr(Dato))
+               comActivo.DiscardInBuffer()
+               Call System.Threading.Thread.Sleep(10)
+               lblEstadoComunicaciones.Text = mvarCadenasRecursos(238) & CStr(Bloque)
+
+               Do
+                  Call My.Application.DoEvents()
+               Loop Until comActivo.BytesToRead >= 1
+               Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
+               DatoRecepcion = VectorRecepcion(0)
+
+               Select Case CInt(DatoRecepcion)
+
+                  Case 6
+
+                  Case 18
+                     Bloque -= 1
+                     Descartados -= 1
+                     If Descartados = 0 Then
+                        lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
+                        Exit Sub
+                     End If
+
+                  Case 21
+                     Bloque = 0
+                     Reintentos -= 1
+                     If Reintentos = 0 Then
+                        lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
+                        Exit Sub
+                     End If
+               End Select
+               FicheroProgramaDescarga.Close()
+
+               lblEstadoComunicaciones.Text = mvarCadenasRecursos(239)
+
+            ' If the header is answered with 21, nothing is uploaded. The code falls through to
+            ' re-enable the buttons and close the port.
+            Case 21
+
+         End Select
+
+         Call HabilitarBotones(True)
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(239)
+         Call DesconectarCom()
+
+
+      Catch ex As Exception
+         Call HabilitarBotones(True)
+         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
+         Exit Sub
+      End Try
+
+   End Sub
+
+   Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      Try
+         Call Me.Close()
+      Catch ex As Exception
+         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
+      End Try
+
+   End Sub
+
+   Private Sub imgLogo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+      Try
+         ' The code 666 acts as a toggle. Double-clicking while it is active goes back to 999,
+         ' removes the hidden tab and strips the title suffix.
+         If mvarVersionPrograma = 666 Then
+            mvarVersionPrograma = 999
+            Me.tabVisualizacion.Parent = Nothing
+            Me.Text = Me.Text.Replace(mvarCadenasRecursos(240), "")
+         Else
+            Dim mvarDato As String
+            mvarDato = InputBox(mvarCadenasRecursos(241), mvarCadenasRecursos(4))
+            ' Non-numeric input makes CInt throw. The Catch then resets the code to 999 and hides
+            ' the tab.
+            If CInt(mvarDato) = 666 Then
+               mvarVersionPrograma = 666
+               MsgBox(mvarCadenasRecursos(242), MsgBoxStyle.Information)
+
+               Me.Text = Me.Text & mvarCadenasRecursos(240)
+
+               ' This check keeps the tab page from being inserted twice. The page is always added
+               ' at the end.
+               If IsNothing(Me.tabVisualizacion.Parent) Then
+                  Me.tabPrincipal.TabPages.Insert(Me.tabPrincipal.TabPages.Count, Me.tabVisualizacion)
+               End If
+            Else
+               Me.tabVisualizacion.Parent = Nothing
+               Me.Text = Replace(Me.Text, mvarCadenasRecursos(240), "")
+            End If
+
+         End If
+      Catch ex As Exception
+         mvarVersionPrograma = 999
+         Me.tabVisualizacion.Parent = Nothing
+
+      End Try
+
+   End Sub
+
+   Private Sub cmbListaPuertos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+      ' Only names of the form COMn with n from 0 to 255 convert. Any other name throws here, and
+      ' this handler does not catch it.
+      mvarPuertoComunicaciones = CByte(cmbListaPuertos.Text.Replace("COM", ""))
+
+   End Sub
+
+   Private Sub btnMedidorDac_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+      frmDAC.Show()
+   End Sub
+
+   Sub chkGPSactivo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+      Try
+         If chkSincronismoGPS.CheckState = CheckState.Checked Then
+            Me.nudMaxGPSOn.Enabled = True
+            Me.nudMaxGPSOff.Enabled = True
+            Me.nudMinSatelites.Enabled = True
+            Me.nudMinCalidadGPS.Enabled = True
+            Me.nudOffsetSincronismoGPS.Enabled = True
+            Me.lblMaxGPSOn.Enabled = True
+            Me.lblMaxGPSOff.Enabled = True
+            Me.lblMaxGPSOnUnidades.Enabled = True
+            Me.lblMaxGPSOffUnidades.Enabled = True
+            Me.lblMinCalidadGPS.Enabled = True
+            Me.lblMinSatelites.Enabled = True
+            Me.lblOffsetSincronismoGPS.Enabled = True
+            Me.lblOffsetSincronismoGPSseg.Enabled = True
+         Else
+            Me.nudMaxGPSOn.Enabled = False
+            Me.nudMaxGPSOff.Enabled = False
+            Me.nudMinSatelites.Enabled = False
+            Me.nudMinCalidadGPS.Enabled = False
+            Me.nudOffsetSincronismoGPS.Enabled = False
+            Me.lblMaxGPSOn.Enabled = False
+            Me.lblMaxGPSOff.Enabled = False
+            Me.lblMaxGPSOnUnidades.Enabled = False
+            Me.lblMaxGPSOffUnidades.Enabled = False
+            Me.lblMinCalidadGPS.Enabled = False
+            Me.lblMinSatelites.Enabled = False
+            Me.lblOffsetSincronismoGPS.Enabled = False
+            Me.lblOffsetSincronismoGPSseg.Enabled = False
+         End If
+      Catch ex As Exception
+      End Try
+   End Sub
+
+   Private Sub imgLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+   End Sub
+
+   ''' <summary>
+   ''' SerialPort raises this event on a worker thread. Fewer than 8 waiting bytes are left for a
+   ''' later event. Of a longer read, only the first 8 bytes of a buffer starting with "MF" are
+   ''' kept, and all other bytes are consumed and dropped.
+   ''' </summary>
+   Private Sub comActivo_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
+      Try
+
+         Dim I As Integer
+         I = comActivo.BytesToRead
+         If I = 0 Then Exit Sub
+
+         If I > 7 Then
+            Dim Buffer(I - 1) As Byte
+            Call comActivo.Read(Buffer, 0, I)
+
+            If Buffer(0) = 77 And Buffer(1) = 70 Then
+               ReDim VectorRes(7)
+               Array.Copy(Buffer, VectorRes, 8)
+            End If
+         End If
+      Catch ex As Exception
+      End Try
+   End Sub
+
+   Private Sub ComboIdioma_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+
+      Try
+         ' A missing language file ends the whole application at once. The choice is saved only
+         ' after a successful load.
+         If Carga_Fichero_De_Lenguaje(Me.ComboIdioma.SelectedItem.ToString) = False Then
+            MsgBox("Error. Falta el fichero de idioma", MsgBoxStyle.Critical)
+            End
+         Else
+            mvarIdioma = Me.ComboIdioma.SelectedItem.ToString
+            Call GuardarConfiguracionInicio()
+         End If
+      Catch ex As Exception
+
+      End Try
+   End Sub
+
+   Private Sub btnEstablecerParametroXDefecto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+      Dim VectorTransmision As Byte()
+      Dim Respuesta As ModComunicaciones.TramaRecibida
+
+      Try
+         ReDim VectorTransmision(7)
+         VectorTransmision(0) = 77 'M
+         VectorTransmision(1) = 70 'F
+         VectorTransmision(2) = 0 'direccion del maestro
+         VectorTransmision(3) = 0 'direccion del esclavo
+         VectorTransmision(4) = 7 'comando de modificacion de parámetros
+         VectorTransmision(5) = 0 'parametro de solicitud
+         VectorTransmision(6) = 0
+
+         Call ConectarCom()
+
+         Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 2)
+
+         If Respuesta.Resultado = 6 Then
+            lblEstadoComunicaciones.Text = mvarCadenasRecursos(302)
+            Call MsgBox((mvarCadenasRecursos(302)), MsgBoxStyle.Information)
+         Else
+            Call MsgBox((mvarCadenasRecursos(303)), MsgBoxStyle.Information)
+            lblEstadoComunicaciones.Text = mvarCadenasRecursos(303)
+         End If
+
+
+         Call DesconectarCom()
+
+      Catch ex As Exception
+      End Try
+   End Sub
+
+   Private Sub btnRestaurarXDefecto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+      Dim VectorTransmision As Byte()
+      Dim Respuesta As ModComunicaciones.TramaRecibida
+
+      Try
+         ReDim VectorTransmision(7)
+         VectorTransmision(0) = 77 'M
+         VectorTransmision(1) = 70 'F
+         VectorTransmision(2) = 0 'direccion del maestro
+         VectorTransmision(3) = 0 'direccion del esclavo
+         VectorTransmision(4) = 8 'comando de modificacion de parámetros restaurar 
+         VectorTransmision(5) = 0 'parametro de solicitud
+         VectorTransmision(6) = 0
+
+         Call ConectarCom()
+         ' If the exchange throws, the Catch restores the default cursor.
+         Me.Cursor = Cursors.WaitCursor
+         Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 3)
+         Me.Cursor = Cursors.Default
+
+         ' Result 2 gets its own message. Every other failure shares message 306.
+         If Respuesta.Resultado <> 6 Then
+            If Respuesta.Resultado = 2 Then
+               lblEstadoComunicaciones.Text = mvarCadenasRecursos(305)
+               Call MsgBox((mvarCadenasRecursos(305)), MsgBoxStyle.Information)
+            Else
+               lblEstadoComunicaciones.Text = mvarCadenasRecursos(306)
+               Call MsgBox((mvarCadenasRecursos(306)), MsgBoxStyle.Information)
+            End If
+         Else
+            ' The parameters are read back while this port is still open, before DesconectarCom
+            ' below.
+            btnLeer_Click(Nothing, Nothing)
+            lblEstadoComunicaciones.Text = mvarCadenasRecursos(304)
+            Call MsgBox((mvarCadenasRecursos(304)), MsgBoxStyle.Information)
+         End If
+
+
+         Call DesconectarCom()
+
+      Catch ex As Exception
+         Me.Cursor = Cursors.Default
+      End Try
+
+
+   End Sub
+
+   Private Sub Fotocelula_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+      Try
+         ' The tab title is wrapped in "**" to mark a change, so "Foto" becomes "**Foto**". The
+         ' check keeps repeated changes from adding more stars.
+         If InStr(tabFotocelula.Text, "*") = 0 Then
+            tabFotocelula.Text = "**" & tabFotocelula.Text & "**"
+         End If
+      Catch ex As Exception
+
+      End Try
+   End Sub
+End Class
