@@ -8,6 +8,26 @@ Partial Public Class frmPrincipal
 
 #Region "Rutinas de acceso al MF"
 
+    Private Sub frmPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The port list goes first, as LeerConfiguracionInicio matches the saved port against it,
+        ' and the language strings before it, as it shows messages 300 and 301.
+        RellenarComboComs(cmbListaPuertos)
+        ComboIdioma.Items.AddRange(ExtraerNombresArchivos(My.Application.Info.DirectoryPath & "\lang", "*.lng"))
+        Carga_Fichero_De_Lenguaje(My.Settings.Idioma)
+        LeerConfiguracionInicio()
+        ComboIdioma.SelectedItem = mvarIdioma
+        ' Joined only now, so that showing the saved language neither reloads it nor saves the
+        ' settings again.
+        AddHandler ComboIdioma.SelectedIndexChanged, AddressOf ComboIdioma_SelectedIndexChanged
+        InicializarVerctoresLux()
+        If mvarVersionPrograma <> VERSION_FABRICANTE Then tabVisualizacion.Parent = Nothing
+    End Sub
+
+    Private Sub btnLeer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        LeerParametrosMF12()
+        EliminarAvisoParametrosSinGuardar()
+    End Sub
+
     Public Sub AbrirArchivoMF(ByVal Archivo As String)
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         'Rutina para cargar un archivo de datos de configuracion de mf
