@@ -102,8 +102,8 @@ Module ModComunicaciones
 
                 .comActivo.Open()
 
-                ' Stores only the number, so "COM3" becomes "3".
-                mvarPuertoComunicaciones = Replace(CStr(.cmbListaPuertos.SelectedItem), "COM", "")
+                ' Stores only the number, so "COM3" becomes 3; a name with no COM number gives 0.
+                mvarPuertoComunicaciones = Val(Replace(CStr(.cmbListaPuertos.SelectedItem), "COM", ""))
                 .tssEstado.BackgroundImage = My.Resources.verde_12x12
 
                 Return True

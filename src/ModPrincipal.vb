@@ -75,7 +75,7 @@ Module ModPrincipal
     'mvarsensorluz=0 --> Fotodiodo(FWX o HW3)
     'mvarsensorluz=1 --> Fotocélula NOAX
 
-    Public FactorCorrienteCoronaLedMF12 As Double ' variable para almacenar la it usada en la regulacion de la Corona
+    Public FactorCorrienteCoronaLedMF12 As Double = FACTOR_CORRIENTE_CORONALED_XDEFECTO ' variable para almacenar la it usada en la regulacion de la Corona
 
     'Dimensiones de tablas de correspondencia entre luxes y AD
     Public Lux(60) As Integer         'vector que contendra los luxes

@@ -213,7 +213,7 @@ Partial Public Class frmPrincipal
 
    End Sub
 
-   Private Sub btnIniciarMF12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnIniciarMF12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIniciarMF12.Click
       Dim VectorTransmision As Byte()
       Dim RespuestaRecibida As ModComunicaciones.TramaRecibida
       Dim I As Integer
@@ -268,16 +268,16 @@ Partial Public Class frmPrincipal
 
    End Sub
 
-   Private Sub CEditarRitmos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub CEditarRitmos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CEditarRitmos.Click
       Call frmPautas.ShowDialog()
    End Sub
 
-   Private Sub btnTransmitirUsuario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnTransmitirUsuario_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTransmitirUsuario.Click
       frmPautas.AbrirPautasUsuario()
       frmPautas.EscribirPautasUsuario()
    End Sub
 
-   Private Sub btnFirmware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnFirmware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFirmware.Click
       Call GrabaMicro()
    End Sub
 
@@ -562,7 +562,7 @@ Partial Public Class frmPrincipal
 
    End Sub
 
-   Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnSalir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalir.Click
       Try
          Call Me.Close()
       Catch ex As Exception
@@ -571,7 +571,7 @@ Partial Public Class frmPrincipal
 
    End Sub
 
-   Private Sub imgLogo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub imgLogo_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles imgLogo.DoubleClick
 
       Try
          ' The code 666 acts as a toggle. Double-clicking while it is active goes back to 999,
@@ -610,19 +610,18 @@ Partial Public Class frmPrincipal
 
    End Sub
 
-   Private Sub cmbListaPuertos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub cmbListaPuertos_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbListaPuertos.SelectedIndexChanged
 
-      ' Only names of the form COMn with n from 0 to 255 convert. Any other name throws here, and
-      ' this handler does not catch it.
-      mvarPuertoComunicaciones = CByte(cmbListaPuertos.Text.Replace("COM", ""))
+      ' Names of the form COMn keep n; a name with no COM number, such as /dev/ttyUSB0, gives 0.
+      mvarPuertoComunicaciones = CByte(Val(cmbListaPuertos.Text.Replace("COM", "")))
 
    End Sub
 
-   Private Sub btnMedidorDac_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnMedidorDac_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMedidorDac.Click
       frmDAC.Show()
    End Sub
 
-   Sub chkGPSactivo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+   Sub chkGPSactivo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSincronismoGPS.CheckedChanged
       Try
          If chkSincronismoGPS.CheckState = CheckState.Checked Then
             Me.nudMaxGPSOn.Enabled = True
@@ -666,7 +665,7 @@ Partial Public Class frmPrincipal
    ''' later event. Of a longer read, only the first 8 bytes of a buffer starting with "MF" are
    ''' kept, and all other bytes are consumed and dropped.
    ''' </summary>
-   Private Sub comActivo_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs)
+   Private Sub comActivo_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles comActivo.DataReceived
       Try
 
          Dim I As Integer
@@ -703,7 +702,7 @@ Partial Public Class frmPrincipal
       End Try
    End Sub
 
-   Private Sub btnEstablecerParametroXDefecto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnEstablecerParametroXDefecto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEstablecerParametroXDefecto.Click
 
       Dim VectorTransmision As Byte()
       Dim Respuesta As ModComunicaciones.TramaRecibida
@@ -737,7 +736,7 @@ Partial Public Class frmPrincipal
       End Try
    End Sub
 
-   Private Sub btnRestaurarXDefecto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub btnRestaurarXDefecto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRestaurarXDefecto.Click
 
       Dim VectorTransmision As Byte()
       Dim Respuesta As ModComunicaciones.TramaRecibida
@@ -785,7 +784,7 @@ Partial Public Class frmPrincipal
 
    End Sub
 
-   Private Sub Fotocelula_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+   Private Sub Fotocelula_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudLuzBalizaOn.ValueChanged, nudLuzBalizaOff.ValueChanged, nudRetardoFotocelula.ValueChanged
       Try
          ' The tab title is wrapped in "**" to mark a change, so "Foto" becomes "**Foto**". The
          ' check keeps repeated changes from adding more stars.

@@ -11,7 +11,7 @@ Partial Public Class frmPrincipal
     ''' Marks the tab as unsaved by wrapping its title in "**". Any asterisk already in the title
     ''' counts as a marker, so repeated edits never stack more of them.
     ''' </summary>
-    Private Sub Alimentacion_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Alimentacion_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudAlarmaTemperaturaMaxima.ValueChanged, nudAjusteFinoTensionBateria.ValueChanged, nudTiempoAbsorcion.ValueChanged, nudMuestreoBateria.ValueChanged, cmbTipoBaliza.SelectedIndexChanged, txtHorasPicoDia.TextChanged, txtMinConsumoLed.TextChanged, txtMaxConsumoLed.TextChanged, txtMaxCorrientePanel.TextChanged, txtTestBateria.TextChanged, txtFactorA.TextChanged, txtFactorB.TextChanged, txtFactorC.TextChanged, txtVBoost.TextChanged, txtVFlotacion.TextChanged, txtVMinFlotacion.TextChanged, txtAutoDeteccion6V.TextChanged, txtAutoDeteccion24V.TextChanged
         Try
             If InStr(tabAlimentacion.Text, "*") = 0 Then
                 tabAlimentacion.Text = "**" + tabAlimentacion.Text + "**"
@@ -21,13 +21,13 @@ Partial Public Class frmPrincipal
         End Try
     End Sub
 
-    Private Sub Destellos_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Destellos_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudNumeroDestellosaEjecutar.ValueChanged, nudNumeroDestellosaEjecutar2.ValueChanged, nudTiempoAutoSleep.ValueChanged, nudAtenuacionNocturna.ValueChanged, nudNivelLuminosidad.ValueChanged, nudPorcentajePWMResidual.ValueChanged, nudIntensidadLed.ValueChanged, txtAlarmaBateriaON.TextChanged, txtAlarmaBateriaOFF.TextChanged, chkNaufragio.CheckedChanged, chkSleep.CheckedChanged, cmbFuncionalidad.SelectedIndexChanged, cmbOrigenDestelloLVD.SelectedIndexChanged, cmbTipoRegulacion.SelectedIndexChanged, cmbLVD.SelectedIndexChanged
         If InStr(tabDestellos.Text, "*") = 0 Then
             tabDestellos.Text = "**" + tabDestellos.Text + "**"
         End If
     End Sub
 
-    Private Sub Comunicaciones_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Comunicaciones_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkEnableMensaje21.CheckedChanged, chkSincronismoGPS.CheckedChanged, chkGsmPresente.CheckedChanged, nudIntervaloWakeupBT.ValueChanged, nudDuracionWakeupBT.ValueChanged, nudOffsetSincronismoGPS.ValueChanged, nudMinCalidadGPS.ValueChanged, nudMinSatelites.ValueChanged, nudMaxGPSOn.ValueChanged, nudMaxGPSOff.ValueChanged, nudPasswordInfrarojos.ValueChanged, nudEscaneoInfrarojo.ValueChanged, nudDuracionTelemandoIRDA.ValueChanged, nudTiempoPulsoSincro.ValueChanged, txtOffsetSincronismo.TextChanged, cmbTipoMensaje6.SelectedIndexChanged
         Try
             If InStr(tabComunicaciones.Text, "*") = 0 Then
                 tabComunicaciones.Text = "**" + tabComunicaciones.Text + "**"
@@ -40,7 +40,7 @@ Partial Public Class frmPrincipal
     ''' Also marks the Communications tab. Message 21 and message type 6 are editable only when the
     ''' second port's function is index 2 or 4.
     ''' </summary>
-    Private Sub cmbFuncionalidad2Puerto_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmbFuncionalidad2Puerto_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbFuncionalidad2Puerto.SelectedIndexChanged
         If InStr(tabComunicaciones.Text, "*") = 0 Then
             tabComunicaciones.Text = "**" + tabComunicaciones.Text + "**"
         End If
@@ -77,7 +77,7 @@ Partial Public Class frmPrincipal
     ''' <summary>
     ''' Only the upper limit of 8 is enforced here; non-numeric text is left as typed.
     ''' </summary>
-    Private Sub txtHorasPicoDia_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtHorasPicoDia_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtHorasPicoDia.Leave
         If IsNumeric(txtHorasPicoDia.Text) Then
             If CDec(txtHorasPicoDia.Text) > 8 Then
                 MsgBox("Valor excede el límite: 8", MsgBoxStyle.Information, "Error")
@@ -89,7 +89,7 @@ Partial Public Class frmPrincipal
     ''' <summary>
     ''' Same unsaved marker, for the remote control tab.
     ''' </summary>
-    Private Sub nudTemporizacionExterna1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub nudTemporizacionExterna1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudTemporizacionExterna1.ValueChanged, nudTemporizacionExterna2.ValueChanged, cmbTipoExterna1.SelectedIndexChanged, cmbTipoExterna2.SelectedIndexChanged, cmbReposoExterna1.SelectedIndexChanged, cmbReposoExterna2.SelectedIndexChanged
         If InStr(tabTelemando.Text, "*") = 0 Then
             tabTelemando.Text = "**" + tabTelemando.Text + "**"
         End If

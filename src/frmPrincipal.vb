@@ -23,9 +23,25 @@ Partial Public Class frmPrincipal
         If mvarVersionPrograma <> VERSION_FABRICANTE Then tabVisualizacion.Parent = Nothing
     End Sub
 
-    Private Sub btnLeer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLeer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeer.Click
         LeerParametrosMF12()
         EliminarAvisoParametrosSinGuardar()
+    End Sub
+
+    Private Sub btnEscribir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEscribir.Click
+        EscribirMF12()
+        EliminarAvisoParametrosSinGuardar()
+    End Sub
+
+    Private Sub btnAbrir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAbrir.Click
+        ofdAbrir.Filter = "Parametros|*.mf"
+        ofdAbrir.FileName = ""
+        ofdAbrir.ShowDialog()
+        ' The filter goes again, as GrabaMicro shares this dialog for any firmware file.
+        ofdAbrir.Filter = ""
+        AbrirArchivoMF(ofdAbrir.FileName)
+        ' The form now holds a parameter set, so it may be saved or written, as after a read.
+        If ofdAbrir.FileName <> "" Then HabilitarBotones(True)
     End Sub
 
     Public Sub AbrirArchivoMF(ByVal Archivo As String)
@@ -263,6 +279,7 @@ Partial Public Class frmPrincipal
         'Datos de la baliza
         Valor = num(227) * CType(65536, Double) + num(228) * 256 + num(229)
         Valor = (Valor / 10000000) + (num(225) * 256) + num(226)
+        txtFactorConversionCorrienteMF12.Text = CType(Valor, String)
 
         txtIdentificacion.Text = ""
         ' Bytes 231 to 246 hold the 16-character identification, one character code per byte.
@@ -278,7 +295,7 @@ L1:
         Resume Next
     End Sub
 
-    Private Sub btnGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardar.Click
         GuardarArchivoMF()
         EliminarAvisoParametrosSinGuardar()
     End Sub
@@ -326,7 +343,7 @@ L1:
         End Try
     End Sub 'End GuardarArchivoMF
 
-    Private Sub btnAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAyuda.Click
         '2.1.2
         Try
             Dim FicheroOrigen As String, sufijo As String
@@ -378,7 +395,7 @@ L1:
 #End Region
 
 #Region "Rutinas de test"
-    Private Sub CForzarApagado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CForzarApagado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForzarApagado.Click
         Try
             ' The frame is bytes 0 to 7, and byte 7 stays 0. Byte 4 = 6 selects a test command and
             ' byte 5 selects which test. With byte 5 = 1, byte 6 picks off (0), on (1) or
@@ -409,7 +426,7 @@ L1:
 
     End Sub
 
-    Private Sub btnCatalepsia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCatalepsia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCatalepsia.Click
         Try
             Dim TramaLocal(7) As Byte
             TramaLocal(0) = 77
@@ -433,7 +450,7 @@ L1:
 
     End Sub
 
-    Private Sub btnActivarDebugAIS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnActivarDebugAIS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActivarDebugAis.Click
         Dim TramaLocal(7) As Byte
         TramaLocal(0) = 77
         TramaLocal(1) = 70
@@ -456,7 +473,7 @@ L1:
         End If
     End Sub
 
-    Private Sub btnForzarEncendido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnForzarEncendido_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForzarEncendido.Click
         Try
             Dim TramaLocal(7) As Byte
             TramaLocal(0) = 77
@@ -479,7 +496,7 @@ L1:
         End Try
     End Sub
 
-    Private Sub btnFotocelula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnFotocelula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFotocelula.Click
         Try
             Dim TramaLocal(7) As Byte
             TramaLocal(0) = 77
@@ -502,7 +519,7 @@ L1:
         End Try
     End Sub
 
-    Private Sub btnActivarDebugGPS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnActivarDebugGPS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActivarDebugGPS.Click
         Try
             Dim tmp1 As TramaRecibida
 
@@ -544,7 +561,7 @@ L1:
     End Sub
 
 
-    Private Sub btnTestBateria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTestBateria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestBateria.Click
         Try
             Dim TramaLocal(7) As Byte
             TramaLocal(0) = 77
@@ -567,19 +584,19 @@ L1:
         End Try
     End Sub
 
-    Private Sub chkGsmPresente_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkGsmPresente_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkGsmPresente.CheckedChanged
         ' chkGsmPresente and chkNaufragio exclude each other. Clearing the other box does not
         ' bounce back, because its handler acts only on Checked.
         If chkGsmPresente.CheckState = System.Windows.Forms.CheckState.Checked Then _
    chkNaufragio.CheckState = System.Windows.Forms.CheckState.Unchecked
     End Sub
 
-    Private Sub chkNaufragio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkNaufragio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNaufragio.CheckedChanged
         If chkNaufragio.CheckState = System.Windows.Forms.CheckState.Checked Then _
               chkGsmPresente.CheckState = System.Windows.Forms.CheckState.Unchecked
     End Sub
 
-    Private Sub btnLeerAlarmasTelemando_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLeerAlarmasTelemando_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CLeerAlarmasTelemando.Click
         '2.4.0
         Try
             'Rutina para leer medidas y alarmas del MF
@@ -750,7 +767,7 @@ L1:
         End Try
     End Sub
 
-    Private Sub btnLeerInstantaneos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnLeerInstantaneos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLeerInstantaneos.Click
         InterrogarMF()
     End Sub
 #End Region

@@ -13,6 +13,7 @@ Public Class ArranqueTests
         Assert.Equal("Clear", Forms.frmConsola.brnBorrar.Text)
         Assert.Equal("Night dimming", Forms.frmPrincipal.cmbFuncionalidad.Items(1))
         Assert.False(BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("klingon"))
+        BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("spanish")
     End Sub
 
     <Fact>
@@ -34,5 +35,9 @@ Public Class ArranqueTests
             Assert.Contains("No se ha encontrado el puerto guardado. Seleccione un puerto.", d.Mensajes)
         End Using
         BrilaLor.My.MySettings.Default.Reload()
+        ' Back to client mode for the other tests.
+        BrilaLor.ModPrincipal.mvarVersionPrograma = BrilaLor.ModPrincipal.VERSION_CLIENTE
+        f.tabVisualizacion.Parent = Nothing
+        BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("spanish")
     End Sub
 End Class
