@@ -1,17 +1,35 @@
 Imports BrilaLor.My.MyProject
 
 ''' <summary>
-''' The program as a user starts it, through the launcher's bridge: frmPrincipal shown once (its
-''' Load runs), in Spanish, for every test of the collection.
+''' The program as a user starts it, through the launcher's bridge, with the beacon stand-in on
+''' Puerto: frmPrincipal shown once (its Load runs), in Spanish, with that port chosen, for every
+''' test of the collection.
 ''' </summary>
 Public Class Programa
+    Public Const Puerto As String = "/dev/ttyUSB9"
+    Public Shared Dispositivo As Baliza.Baliza
+
     Public Sub New()
         Lanzador.Lanzador.Iniciar()
+        Dispositivo = New Baliza.Baliza(Puerto, DatosBaliza) With {.Eco = False}
+        Dispositivo.Iniciar()
         BrilaLor.My.MySettings.Default.Idioma = "spanish"
         Using d As New Dialogos()
             Forms.frmPrincipal.Show()
             Dialogos.Esperar(Function() Forms.frmPrincipal.Visible)
         End Using
+        Forms.frmPrincipal.cmbListaPuertos.SelectedItem = Puerto
+    End Sub
+
+    Public Shared ReadOnly Property DatosBaliza As String
+        Get
+            Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "baliza.txt")
+        End Get
+    End Property
+
+    ''' <summary>A click on the control, wherever it sits (a hidden tab page too).</summary>
+    Public Shared Sub Pulsar(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 End Class
 

@@ -70,7 +70,7 @@ Public Module Lanzador
         End SyncLock
         If Not Puerto.IsOpen OrElse Puerto.BytesToRead = 0 Then Exit Sub
         Dim Datos = DirectCast(Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Object() {SerialData.Chars}, Nothing), SerialDataReceivedEventArgs)
-        GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Puerto, New Object() {Datos})
+        GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(Puerto, New Object() {Datos})
     End Sub
 
     Private Sub LeerTextos(ByVal c As Control)
