@@ -315,10 +315,10 @@ Partial Public Class frmPrincipal
 
          DireccionInicio = 0
          LongitudBloque = 128
-         ' The start address is split into whole 128-byte blocks and a remainder. For example, 300
-         ' gives 2 blocks and 44 remaining bytes.
-         Bloques = CInt(DireccionInicio / LongitudBloque)
-         RestoHasta128 = CInt(DireccionInicio - Bloques * LongitudBloque)
+         ' The program length is split into whole 128-byte blocks and a remainder. For example,
+         ' 300 gives 2 blocks and 44 remaining bytes.
+         Bloques = CInt(LongitudPrograma \ LongitudBloque)
+         RestoHasta128 = CInt(LongitudPrograma - Bloques * LongitudBloque)
          Reintentos = 3
          Descartados = 3
          ofdAbrir.ShowDialog()
@@ -347,12 +347,13 @@ Partial Public Class frmPrincipal
          ' The extra 100 ms lets the rest of the reply arrive before everything waiting is read at
          ' once.
          System.Threading.Thread.Sleep(100)
+         ReDim VectorRecepcion(comActivo.BytesToRead - 1)
          Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
          Me.lblEstadoComunicaciones.Text = UBound(VectorRecepcion) & "=> "
          StrRespuesta = ""
          For I = 0 To UBound(VectorRecepcion)
             Me.lblEstadoComunicaciones.Text = Me.lblEstadoComunicaciones.Text & VectorRecepcion(I) & "-"
-            StrRespuesta = VectorRecepcion(I) & VectorRecepcion(I)
+            StrRespuesta = StrRespuesta & Chr(VectorRecepcion(I))
          Next
 
 
@@ -366,65 +367,65 @@ Partial Public Class frmPrincipal
          ' Each is folded by XOR into Dato, which starts at 255, and the result is sent last as
          ' the check byte.
          Dato = 255
-         DatoRecibido = CByte("T")
+         DatoRecibido = CByte(Asc("T"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("E")
+         DatoRecibido = CByte(Asc("E"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("C")
+         DatoRecibido = CByte(Asc("C"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("N")
+         DatoRecibido = CByte(Asc("N"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("O")
+         DatoRecibido = CByte(Asc("O"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("S")
+         DatoRecibido = CByte(Asc("S"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("E")
+         DatoRecibido = CByte(Asc("E"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         DatoRecibido = CByte("L")
+         DatoRecibido = CByte(Asc("L"))
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
          ' The length goes out as three bytes, high byte first. 32768 (&H8000) is sent as 0, 128,
          ' 0.
          DatoRecibido = CByte((LongitudPrograma And 16711680) \ 65536)
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
          DatoRecibido = CByte((LongitudPrograma And 65280) \ 256)
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
          DatoRecibido = CByte(LongitudPrograma And 255)
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
          DatoRecibido = CByte((DireccionInicio And 16711680) \ 65536)
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
          DatoRecibido = CByte((DireccionInicio And 65280) \ 256)
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
          DatoRecibido = CByte(DireccionInicio And 255)
          Dato = Dato Xor DatoRecibido
-         comActivo.Write(CStr(DatoRecibido))
+         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
 
-         comActivo.Write(CStr(Dato))
+         comActivo.Write(New Byte() {Dato}, 0, 1)
 
          lblEstadoComunicaciones.Text = mvarCadenasRecursos(234)
 
@@ -432,6 +433,7 @@ Partial Public Class frmPrincipal
             Call My.Application.DoEvents()
          Loop Until comActivo.BytesToRead >= 1
 
+         ReDim VectorRecepcion(comActivo.BytesToRead - 1)
          Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
 
          DatoRecepcion = VectorRecepcion(0)
@@ -449,15 +451,15 @@ Partial Public Class frmPrincipal
                Dato = 255
 
                For Bloque = 1 To Bloques
-                  comActivo.Write(CStr(LongitudBloque))
+                  comActivo.Write(New Byte() {CByte(LongitudBloque)}, 0, 1)
                   For I = 1 To LongitudBloque
                      DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
-                     comActivo.Write(CStr(DatoRecibido))
+                     comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
                      Dato = Dato Xor DatoRecibido
                      Call System.Threading.Thread.Sleep(1)
                   Next
 
-                  comActivo.Write(CStr(Dato))
+                  comActivo.Write(New Byte() {Dato}, 0, 1)
                   ' Anything received before the check byte is dropped, so the next byte read is
                   ' the reply to this block.
                   comActivo.DiscardInBuffer()
@@ -467,6 +469,7 @@ Partial Public Class frmPrincipal
                   Do
                      Call My.Application.DoEvents()
                   Loop Until comActivo.BytesToRead >= 1
+                  ReDim VectorRecepcion(comActivo.BytesToRead - 1)
                   Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
                   DatoRecepcion = VectorRecepcion(0)
 
@@ -500,15 +503,15 @@ Partial Public Class frmPrincipal
 
                ' The remainder goes out as one final short block with its own length byte and
                ' check byte. Its reply is handled with the same codes as a full block.
-               comActivo.Write(CStr(RestoHasta128))
+               comActivo.Write(New Byte() {CByte(RestoHasta128)}, 0, 1)
                For I = 1 To RestoHasta128
                   DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
-                  comActivo.Write(CStr(DatoRecibido))
+                  comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
                   Dato = Dato Xor DatoRecibido
                   Call System.Threading.Thread.Sleep(1)
                Next
 
-               comActivo.Write(CStr(Dato))
+               comActivo.Write(New Byte() {Dato}, 0, 1)
                comActivo.DiscardInBuffer()
                Call System.Threading.Thread.Sleep(10)
                lblEstadoComunicaciones.Text = mvarCadenasRecursos(238) & CStr(Bloque)
@@ -516,6 +519,7 @@ Partial Public Class frmPrincipal
                Do
                   Call My.Application.DoEvents()
                Loop Until comActivo.BytesToRead >= 1
+               ReDim VectorRecepcion(comActivo.BytesToRead - 1)
                Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
                DatoRecepcion = VectorRecepcion(0)
 

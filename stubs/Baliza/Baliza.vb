@@ -40,6 +40,7 @@ Public Class Baliza
     Private UltimaActividad As Date
     Private Saludado As Boolean
     Private SiguienteLinea As Date
+    Private LineasGPS As Integer
     Private RespuestaPendiente As Integer = -1
     Private MomentoRespuesta As Date
     Private LongitudFirmware As Integer
@@ -112,7 +113,8 @@ Public Class Baliza
         Do While Activo
             poll(Espera, 1, 10)
             If (Espera(0).revents And POLLHUP) <> 0 Then
-                ' No one holds the port open.
+                ' No one holds the port open. GPS debug text ends once a reader has closed it.
+                If LineasGPS > 0 Then DepuracionGPS = False
                 Abierto = False
                 Thread.Sleep(10)
                 Continue Do
@@ -148,6 +150,7 @@ Public Class Baliza
         If DepuracionGPS AndAlso Now >= SiguienteLinea Then
             Enviar(Text.Encoding.ASCII.GetBytes("$GPRMC," & Now.ToString("HHmmss") & ".00,A,4330.000,N,00800.000,W,0.0,0.0," & Now.ToString("ddMMyy") & ",,,A" & vbCrLf))
             SiguienteLinea = Now.AddMilliseconds(500)
+            LineasGPS += 1
         ElseIf Not DepuracionGPS AndAlso Not Saludado AndAlso Estado = Fase.Tramas AndAlso (Now - UltimaActividad).TotalMilliseconds > 700 Then
             ' The bootloader's greeting, once the port has been open and silent for a while.
             Enviar(Text.Encoding.ASCII.GetBytes("MF>" & vbCr))
@@ -182,7 +185,7 @@ Public Class Baliza
                     For i = 0 To 13
                         Check = Check Xor Cabecera(i)
                     Next
-                    If Check <> Cabecera(14) Then
+                    If Bloqueado OrElse Check <> Cabecera(14) Then
                         Informar("firmware header refused: check " & Cabecera(14) & ", expected " & Check)
                         Enviar({21})
                         Continue Do
@@ -214,8 +217,9 @@ Public Class Baliza
                     ' The tool empties its input right after the check byte, so the reply waits.
                     RespuestaPendiente = If(Correcto, 6, 18)
                     MomentoRespuesta = Now.AddMilliseconds(40)
-                    If Recibidos >= LongitudFirmware Then
-                        Informar("firmware taken: " & Recibidos & " bytes, every check " & If(FirmwareCorrecto, "good", "NOT good"))
+                    ' The upload ends with a short block, the remainder, which may be empty.
+                    If Longitud < 128 Then
+                        Informar("firmware taken: " & Recibidos & " bytes of " & LongitudFirmware & ", every check " & If(FirmwareCorrecto, "good", "NOT good"))
                         Estado = Fase.Tramas
                     End If
             End Select
@@ -259,6 +263,7 @@ Public Class Baliza
                 Case 131
                     If Direccion = 31 Then
                         DepuracionGPS = True
+                        LineasGPS = 0
                         SiguienteLinea = Now.AddMilliseconds(500)
                     End If
                 Case Else
