@@ -6,16 +6,24 @@
  *    such lines and the kernel answers "Inappropriate ioctl for device", so the port never opens.
  *    Here those calls succeed on a terminal, and the lines read back as set.
  *
- * 2. Process.Start of a document or a folder: Mono first tries to run it as a program and then
+ * 2. A file created under a name that differs only in case from one that exists (the program
+ *    reads user.bin and writes User.bin): MONO_IOMAP=all finds the existing file but this Mono
+ *    still creates a new one. Here the existing file is opened, as on Windows.
+ *
+ * 3. Process.Start of a document or a folder: Mono first tries to run it as a program and then
  *    means to hand it to xdg-open, but this Mono gives up before it does. Here a document or folder
  *    that Mono checks for execution passes the check, and the exec that follows runs xdg-open with
  *    its path instead, as a desktop's shell would.
  */
 #define _GNU_SOURCE
+#include <dirent.h>
 #include <dlfcn.h>
 #include <errno.h>
+#include <fcntl.h>
 #include <stdarg.h>
+#include <stdio.h>
 #include <string.h>
+#include <strings.h>
 #include <sys/ioctl.h>
 #include <sys/stat.h>
 #include <unistd.h>
@@ -42,6 +50,33 @@ int ioctl(int fd, unsigned long pedido, ...)
 }
 
 static int (*real_stat)(const char *, struct stat *);
+
+int open(const char *ruta, int flags, ...)
+{
+    static int (*real)(const char *, int, ...);
+    va_list ap;
+    va_start(ap, flags);
+    mode_t modo = (flags & O_CREAT) ? va_arg(ap, mode_t) : 0;
+    va_end(ap);
+    if (!real) real = dlsym(RTLD_NEXT, "open");
+    if (!real_stat) real_stat = dlsym(RTLD_NEXT, "stat");
+    struct stat st;
+    const char *barra = strrchr(ruta, '/');
+    if ((flags & O_CREAT) && barra && real_stat(ruta, &st) != 0) {
+        char carpeta[4096], otra[4096 + 256];
+        snprintf(carpeta, sizeof carpeta, "%.*s", (int)(barra - ruta), ruta);
+        DIR *d = opendir(carpeta[0] ? carpeta : "/");
+        struct dirent *e;
+        while (d && (e = readdir(d)))
+            if (strcasecmp(e->d_name, barra + 1) == 0) {
+                snprintf(otra, sizeof otra, "%s/%s", carpeta, e->d_name);
+                closedir(d);
+                return real(otra, flags, modo);
+            }
+        if (d) closedir(d);
+    }
+    return real(ruta, flags, modo);
+}
 
 /* The path with its backslashes turned into slashes, as MONO_IOMAP=all reads it; Mono leaves a
    trailing backslash, such as that of a folder, as it is. */

@@ -29,6 +29,8 @@ Public Class Baliza
     ''' <summary>Sends GPS debug text (after command 131, address 31) until the next frame.</summary>
     Public DepuracionGPS As Boolean
     Public ReadOnly Puerto As String
+    ''' <summary>How many frames it has answered.</summary>
+    Public TramasRespondidas As Integer
     ''' <summary>Whether each answered frame is written to the standard output.</summary>
     Public Eco As Boolean = True
 
@@ -273,6 +275,7 @@ Public Class Baliza
         Dim Salida() As Byte = {77, 70, Parametros(249), Parametros(250), Resultado, Direccion, Respuesta, 0}
         Salida(7) = Suma(Salida)
         Enviar(Salida)
+        TramasRespondidas += 1
         Informar("command " & Comando & " address " & Direccion & " data " & Dato & " -> " & Resultado & " data " & Respuesta)
     End Sub
 
