@@ -25,7 +25,12 @@ Public Class Dialogos
     Private Sub Vigilar()
         Do While Activo
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                If f.Visible AndAlso f.Modal AndAlso Atendidos.Add(f) Then f.BeginInvoke(Sub() Atender(f))
+                ' A dialog may be shown again (the same OpenFileDialog), so one closed is forgotten.
+                If Not f.Visible Then
+                    Atendidos.Remove(f)
+                ElseIf f.Modal AndAlso Atendidos.Add(f) Then
+                    f.BeginInvoke(Sub() Atender(f))
+                End If
             Next
             Thread.Sleep(50)
         Loop
