@@ -6,6 +6,8 @@ Imports BrilaLor.My.MyProject
 ''' test of the collection.
 ''' </summary>
 Public Class Programa
+    Implements IDisposable
+
     Public Const Puerto As String = "/dev/ttyUSB9"
     Public Shared Dispositivo As Baliza.Baliza
 
@@ -26,6 +28,10 @@ Public Class Programa
             Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "baliza.txt")
         End Get
     End Property
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Dispositivo.Detener()
+    End Sub
 
     ''' <summary>A click on the control, wherever it sits (a hidden tab page too).</summary>
     Public Shared Sub Pulsar(ByVal c As Control)

@@ -92,6 +92,8 @@ Public Class Baliza
         cfmakeraw(Termios)
         tcsetattr(fd, 0, Termios)
         close(fd)
+        ' Only a link of an earlier run is replaced, never a real port.
+        If File.Exists(Puerto) AndAlso (File.GetAttributes(Puerto) And FileAttributes.ReparsePoint) = 0 Then Throw New IOException(Puerto & " exists")
         unlink(Puerto)
         If symlink(Esclavo, Puerto) <> 0 Then Throw New IOException("symlink " & Puerto)
         Activo = True
