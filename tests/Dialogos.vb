@@ -14,34 +14,29 @@ Public Class Dialogos
     Public Texto As String = ""
     Public Fichero As String
     Private ReadOnly Atendidos As New HashSet(Of Form)
-    Private ReadOnly Vigilante As Thread
-    Private Activo As Boolean = True
+    Private ReadOnly Vigilante As New System.Windows.Forms.Timer With {.Interval = 50}
 
+    ''' <summary>Answers the dialogs that open on this thread, while its messages are handled.</summary>
     Public Sub New()
-        Vigilante = New Thread(AddressOf Vigilar) With {.IsBackground = True}
+        AddHandler Vigilante.Tick, AddressOf Vigilar
         Vigilante.Start()
     End Sub
 
-    Private Sub Vigilar()
-        Do While Activo
-            For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                ' A dialog may be shown again (the same OpenFileDialog), so one closed is forgotten.
-                If Not f.Visible Then
-                    Atendidos.Remove(f)
-                ElseIf f.Modal AndAlso Atendidos.Add(f) Then
-                    f.BeginInvoke(Sub() Atender(f))
-                End If
-            Next
-            Thread.Sleep(50)
-        Loop
+    Private Sub Vigilar(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            ' A dialog may be shown again (the same OpenFileDialog), so one closed is forgotten.
+            If Not f.Visible Then
+                Atendidos.Remove(f)
+            ElseIf f.Modal AndAlso Atendidos.Add(f) Then
+                Atender(f)
+            End If
+        Next
     End Sub
 
     Private Sub Atender(ByVal f As Form)
         Select Case f.GetType().Name
             Case "MessageBoxForm"
-                SyncLock Mensajes
-                    Mensajes.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                End SyncLock
+                Mensajes.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                 Pulsar(f, Respuesta)
             Case "DialogForm"
                 If Fichero Is Nothing Then
@@ -57,7 +52,10 @@ Public Class Dialogos
     End Sub
 
     Private Shared Sub Pulsar(ByVal f As Form, ByVal ParamArray Botones() As String)
-        f.Controls.OfType(Of Button).First(Function(b) Botones.Contains(b.Text.Replace("&", ""))).PerformClick()
+        ' With no such button the first one is pressed, so that an unexpected box never hangs a test.
+        Dim Todos = f.Controls.OfType(Of Button)()
+        Dim Boton = If(Todos.FirstOrDefault(Function(b) Botones.Contains(b.Text.Replace("&", ""))), Todos.First())
+        Boton.PerformClick()
     End Sub
 
     ''' <summary>Waits, handling the program's events, until the condition holds or time runs out.</summary>
@@ -71,7 +69,6 @@ Public Class Dialogos
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Activo = False
-        Vigilante.Join()
+        Vigilante.Dispose()
     End Sub
 End Class

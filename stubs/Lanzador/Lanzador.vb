@@ -1,13 +1,12 @@
 Imports System.IO.Ports
 Imports System.Reflection
-Imports System.Threading
 
 ''' <summary>
 ''' Runs a Windows Forms program under Mono and bridges, while it runs, two gaps of Mono's Windows
 ''' Forms that Windows does not have (a stand-in for that part of the host, never part of the
 ''' program):
-''' - SerialPort never raises DataReceived: here it is raised, through the form's BeginInvoke, for
-'''   each open SerialPort of an open form while bytes wait in it.
+''' - SerialPort never raises DataReceived: here it is raised, on the forms' thread, for each open
+'''   SerialPort of an open form while bytes wait in it.
 ''' - A NumericUpDown whose Text is set keeps its old Value, where Windows reads the new text on
 '''   the next use: here the text is read into Value as soon as it is set.
 ''' Usage: mono Lanzador.exe Programa.exe [arguments]
@@ -24,37 +23,28 @@ Public Module Lanzador
         Return Dominio.ExecuteAssembly(Programa, Argumentos.Skip(1).ToArray())
     End Function
 
-    Private ReadOnly Pendientes As New HashSet(Of SerialPort)
     Private ReadOnly Vistos As New HashSet(Of Form)
+    Private Vigilante As Timer
 
-    ''' <summary>Starts the bridge for the forms this process opens.</summary>
+    ''' <summary>
+    ''' Starts the bridge for the forms this process opens. It runs on the calling thread, which
+    ''' must be the one that runs the forms: a timer there looks at them while its messages are
+    ''' handled (Application.Run, DoEvents, a modal dialog).
+    ''' </summary>
     Public Sub Iniciar()
-        Dim Vigilante As New Thread(AddressOf Vigilar) With {.IsBackground = True, .Name = "Lanzador"}
+        Vigilante = New Timer With {.Interval = 10}
+        AddHandler Vigilante.Tick, AddressOf Vigilar
         Vigilante.Start()
     End Sub
 
-    Private Sub Vigilar()
-        Do
-            Try
-                For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-                    If Not f.IsHandleCreated OrElse f.IsDisposed Then Continue For
-                    SyncLock Vistos
-                        If Vistos.Add(f) Then f.BeginInvoke(New Action(Sub() LeerTextos(f)))
-                    End SyncLock
-                    For Each Puerto In PuertosDe(f)
-                        If Puerto.IsOpen AndAlso Puerto.BytesToRead > 0 Then
-                            SyncLock Pendientes
-                                If Not Pendientes.Add(Puerto) Then Continue For
-                            End SyncLock
-                            f.BeginInvoke(New Action(Sub() AvisarDatos(Puerto)))
-                        End If
-                    Next
-                Next
-            Catch ex As Exception
-                ' A form that closes meanwhile is seen again on the next turn.
-            End Try
-            Thread.Sleep(10)
-        Loop
+    Private Sub Vigilar(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            If Vistos.Add(f) Then LeerTextos(f)
+            For Each Puerto In PuertosDe(f)
+                If Puerto.IsOpen AndAlso Puerto.BytesToRead > 0 Then AvisarDatos(Puerto)
+            Next
+        Next
+        Vistos.RemoveWhere(Function(f) f.IsDisposed)
     End Sub
 
     Private Function PuertosDe(ByVal f As Form) As IEnumerable(Of SerialPort)
@@ -65,10 +55,6 @@ Public Module Lanzador
     End Function
 
     Private Sub AvisarDatos(ByVal Puerto As SerialPort)
-        SyncLock Pendientes
-            Pendientes.Remove(Puerto)
-        End SyncLock
-        If Not Puerto.IsOpen OrElse Puerto.BytesToRead = 0 Then Exit Sub
         Dim Datos = DirectCast(Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Object() {SerialData.Chars}, Nothing), SerialDataReceivedEventArgs)
         GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(Puerto, New Object() {Datos})
     End Sub
