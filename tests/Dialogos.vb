@@ -13,7 +13,7 @@ Public Class Dialogos
     Public Respuesta As String = "OK"
     Public Texto As String = ""
     Public Fichero As String
-    Private ReadOnly Atendidos As New HashSet(Of Form)
+    Private ReadOnly Atendidos As New Dictionary(Of Form, Date)
     Private ReadOnly Vigilante As New System.Windows.Forms.Timer With {.Interval = 50}
 
     ''' <summary>Answers the dialogs that open on this thread, while its messages are handled.</summary>
@@ -24,10 +24,15 @@ Public Class Dialogos
 
     Private Sub Vigilar(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            ' A dialog may be shown again (the same OpenFileDialog), so one closed is forgotten.
+            ' A message box is read once. A file or input dialog is answered a second after it
+            ' opens, and again while it stays open: Mono's file dialog can hang when it is closed
+            ' while it still fills its list.
             If Not f.Visible Then
                 Atendidos.Remove(f)
-            ElseIf f.Modal AndAlso Atendidos.Add(f) Then
+            ElseIf f.Modal AndAlso Not Atendidos.ContainsKey(f) Then
+                Atendidos(f) = Now
+                If f.GetType().Name = "MessageBoxForm" Then Atender(f)
+            ElseIf f.Modal AndAlso f.GetType().Name <> "MessageBoxForm" AndAlso Now > Atendidos(f).AddSeconds(1) Then
                 Atender(f)
             End If
         Next

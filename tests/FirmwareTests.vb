@@ -9,7 +9,7 @@ Public Class FirmwareTests
     Private ReadOnly b As Baliza.Baliza = Programa.Dispositivo
 
     Private Function Subir(ByVal Contenido() As Byte) As List(Of String)
-        Dim Fichero = Path.GetTempFileName()
+        Dim Fichero = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "brilalor-fw")).FullName, "firmware.bin")
         File.WriteAllBytes(Fichero, Contenido)
         f.cmbListaPuertos.SelectedItem = Programa.Puerto
         b.Firmware = Nothing
