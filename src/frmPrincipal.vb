@@ -37,7 +37,7 @@ Partial Public Class frmPrincipal
         ofdAbrir.Filter = "Parametros|*.mf"
         ofdAbrir.FileName = ""
         ofdAbrir.ShowDialog()
-        ' The filter goes again, as GrabaMicro shares this dialog for any firmware file.
+        ' The filter is cleared again, since GrabaMicro shares this dialog for any firmware file.
         ofdAbrir.Filter = ""
         AbrirArchivoMF(ofdAbrir.FileName)
         ' The form now holds a parameter set, so it may be saved or written, as after a read.

@@ -1,5 +1,5 @@
 /*
- * Bridges two gaps of Mono on Linux, loaded with LD_PRELOAD into the program (never part of it):
+ * Bridges three gaps of Mono on Linux, loaded with LD_PRELOAD into the program (never part of it):
  *
  * 1. Mono's SerialPort sets and reads the modem-control lines (TIOCMBIS, TIOCMBIC, TIOCMGET,
  *    TIOCMSET) when it opens a port. A pseudo-terminal, such as the beacon stand-in's port, has no
