@@ -321,10 +321,11 @@ Partial Public Class frmPrincipal
          RestoHasta128 = CInt(LongitudPrograma - Bloques * LongitudBloque)
          Reintentos = 3
          Descartados = 3
+         ofdAbrir.FileName = ""
          ofdAbrir.ShowDialog()
          Ruta = ofdAbrir.FileName
-         ' A cancelled dialog leaves FileName empty, so the method returns before the port is
-         ' touched.
+         ' FileName is cleared before the dialog opens, so a cancelled dialog leaves it empty and
+         ' the method returns before the port is touched.
          If Ruta = "" Then Exit Sub
 
          lblEstadoComunicaciones.Text = mvarCadenasRecursos(232)

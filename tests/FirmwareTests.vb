@@ -41,4 +41,21 @@ Public Class FirmwareTests
             b.Bloqueado = False
         End Try
     End Sub
+
+    <Fact>
+    Public Sub DialogoCanceladoNoSubeElUltimoFicheroElegido()
+        Dim Fichero = Path.Combine(Path.GetTempPath(), "brilalor-cancelado.mf")
+        File.WriteAllLines(Fichero, FormularioTests.Parametros().Select(Function(v) v.ToString()))
+        Using d As New Dialogos() With {.Fichero = Fichero}
+            f.btnAbrir.PerformClick()
+        End Using
+        Assert.Equal(Fichero, f.ofdAbrir.FileName)
+        b.Bloqueado = False
+        b.Firmware = Nothing
+        Using d As New Dialogos()
+            Programa.Pulsar(f.btnFirmware)
+        End Using
+        Assert.Null(b.Firmware)
+        Assert.False(f.comActivo.IsOpen)
+    End Sub
 End Class
