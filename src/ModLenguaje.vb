@@ -273,33 +273,37 @@ Module ModLenguaje
 
             'Tipo baliza
             .cmbTipoBaliza.Items.Clear()
-            ' The text indices are taken in the order 291, 297, 294. No default selection is set
-            ' for this list or the alarm lists below after they are refilled.
+            ' The text indices are taken in the order 291, 297, 294.
             .cmbTipoBaliza.Items.Add(mvarCadenasRecursos(291))
             .cmbTipoBaliza.Items.Add(mvarCadenasRecursos(297))
             .cmbTipoBaliza.Items.Add(mvarCadenasRecursos(294))
+            If .cmbTipoBaliza.SelectedIndex < 0 Then .cmbTipoBaliza.SelectedIndex = 0
 
             'Tipos de alarma para las entradas digitales
             .cmbTipoExterna1.Items.Clear()
             .cmbTipoExterna1.Items.Add(mvarCadenasRecursos(325))
             .cmbTipoExterna1.Items.Add(mvarCadenasRecursos(326))
             .cmbTipoExterna1.Items.Add(mvarCadenasRecursos(327))
+            If .cmbTipoExterna1.SelectedIndex < 0 Then .cmbTipoExterna1.SelectedIndex = 0
 
             'Estado de reposo de la alarma para las entradas digitales
             .cmbReposoExterna1.Items.Clear()
             .cmbReposoExterna1.Items.Add(mvarCadenasRecursos(328))
             .cmbReposoExterna1.Items.Add(mvarCadenasRecursos(329))
+            If .cmbReposoExterna1.SelectedIndex < 0 Then .cmbReposoExterna1.SelectedIndex = 0
 
             'Tipos de alarma para las entradas digitales
             .cmbTipoExterna2.Items.Clear()
             .cmbTipoExterna2.Items.Add(mvarCadenasRecursos(325))
             .cmbTipoExterna2.Items.Add(mvarCadenasRecursos(326))
             .cmbTipoExterna2.Items.Add(mvarCadenasRecursos(327))
+            If .cmbTipoExterna2.SelectedIndex < 0 Then .cmbTipoExterna2.SelectedIndex = 0
 
             'Estado de reposo de la alarma para las entradas digitales
             .cmbReposoExterna2.Items.Clear()
             .cmbReposoExterna2.Items.Add(mvarCadenasRecursos(328))
             .cmbReposoExterna2.Items.Add(mvarCadenasRecursos(329))
+            If .cmbReposoExterna2.SelectedIndex < 0 Then .cmbReposoExterna2.SelectedIndex = 0
 
             'Tipo mensaje6
             .cmbTipoMensaje6.Items.Clear()

@@ -17,6 +17,35 @@ Public Class ArranqueTests
     End Sub
 
     <Fact>
+    Public Sub ElegirIdiomaTrasLeerRotulaGuardaYDejaEscribir()
+        Dim f = Forms.frmPrincipal
+        Dim b = Programa.Dispositivo
+        b.Cargar(Programa.DatosBaliza)
+        f.cmbListaPuertos.SelectedItem = Programa.Puerto
+        Dim Listas = {f.cmbFuncionalidad, f.cmbLVD, f.cmbTipoRegulacion, f.cmbOrigenDestelloLVD, f.cmbFuncionalidad2Puerto,
+                      f.cmbTipoBaliza, f.cmbTipoExterna1, f.cmbReposoExterna1, f.cmbTipoExterna2, f.cmbReposoExterna2}
+        Using d As New Dialogos()
+            Try
+                Programa.Pulsar(f.btnLeer)
+                f.ComboIdioma.SelectedItem = "english"
+                Assert.Equal("Read beacon", f.btnLeer.Text)
+                BrilaLor.My.MySettings.Default.Reload()
+                Assert.Equal("english", BrilaLor.My.MySettings.Default.Idioma)
+                Assert.All(Listas, Sub(c) Assert.Equal(0, c.SelectedIndex))
+
+                For Each i In {53, 72, 73, 76, 77}
+                    b.Parametros(i) = 9
+                Next
+                Programa.Pulsar(f.btnEscribir)
+                Assert.Equal({0, 0, 0, 0, 0}, {53, 72, 73, 76, 77}.Select(Function(i) CInt(b.Parametros(i))))
+                Assert.Empty(d.Mensajes)
+            Finally
+                f.ComboIdioma.SelectedItem = "spanish"
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ModoFabricanteSoloConVersion666Guardada()
         BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("spanish")
         Dim f = Forms.frmPrincipal
