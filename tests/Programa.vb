@@ -29,7 +29,13 @@ Public Class Programa
         End Get
     End Property
 
+    ''' <summary>
+    ''' The window is disposed, as closing it disposes it at the program's end. Left to Mono's
+    ''' finalizers at exit, its status bar's progress bar host disposes the bar after the bar's
+    ''' own buffer is finalized, which throws, and the run ends with exit code 1.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        Forms.frmPrincipal.Dispose()
         Dispositivo.Detener()
     End Sub
 
