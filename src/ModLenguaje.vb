@@ -358,7 +358,7 @@ Module ModLenguaje
                     Else
                         ' Si el valor actual no supera el total
                         ' Asignamos el valor normal
-                        mvarCadenasRecursos(intContador) = DatosFila(1)
+                        mvarCadenasRecursos(CInt(DatosFila(0))) = DatosFila(1)
                     End If
 
                 End If

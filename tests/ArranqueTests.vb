@@ -13,7 +13,19 @@ Public Class ArranqueTests
         Assert.Equal("Clear", Forms.frmConsola.brnBorrar.Text)
         Assert.Equal("Night dimming", Forms.frmPrincipal.cmbFuncionalidad.Items(1))
         Assert.False(BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("klingon"))
-        BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("spanish")
+
+        ' Each text goes to its own number, whatever order the file gives them in.
+        Dim Carpeta = IO.Path.Combine(Application.Info.DirectoryPath, "lang")
+        Dim Lineas = IO.File.ReadAllLines(IO.Path.Combine(Carpeta, "spanish.lng")).Reverse()
+        IO.File.WriteAllText(IO.Path.Combine(Carpeta, "desordenado.lng"), String.Join(vbCrLf, Lineas))
+        Try
+            Assert.True(BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("desordenado"))
+            Assert.Equal("Leer baliza", Forms.frmPrincipal.btnLeer.Text)
+            Assert.Equal("Atenuación nocturna", Forms.frmPrincipal.cmbFuncionalidad.Items(1))
+        Finally
+            IO.File.Delete(IO.Path.Combine(Carpeta, "desordenado.lng"))
+            BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("spanish")
+        End Try
     End Sub
 
     <Fact>
