@@ -122,19 +122,22 @@ Public Class frmAnalogicInput
     End Sub
 
     ''' <summary>
-    ''' Formats at least two integer digits, a point and two decimals, e.g. 3.456 gives "03.46".
-    ''' Returns "" on error.
+    ''' Formats at least two integer digits, a point and two decimals, e.g. 3.456 gives "03.46",
+    ''' 3.996 gives "04.00" and -1.5 gives "-01.50". Returns "" on error.
     ''' </summary>
     Public Function ConvDobleLed(ByVal Valor As Single) As String
         Try
+            ' Rounded to hundredths first, so a carry reaches the integer part.
+            Valor = Math.Round(Valor, 2)
             'Calculo de la Parte Entera
             Dim p1 As Integer = Fix(Valor)
-            Dim cad As String = p1.ToString.PadLeft(2, "0"c) + "."
+            Dim cad As String = If(Valor < 0, "-", "") & Math.Abs(p1).ToString.PadLeft(2, "0"c) + "."
             'calculo de la parte decimal
             Valor = Valor - p1
             Valor = Valor * 100
-            ' Assigning a Single to an Integer rounds instead of truncating, so 45.6 becomes 46.
-            Dim p2 As Integer = Valor
+            ' Assigning a Single to an Integer rounds instead of truncating, so 45.6 becomes 46. The
+            ' sign is already in front of the integer part.
+            Dim p2 As Integer = Math.Abs(Valor)
             cad = cad & p2.ToString.PadLeft(2, "0"c)
             Return cad
         Catch ex As Exception

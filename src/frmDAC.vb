@@ -24,7 +24,9 @@ Public Class frmDAC
             Me.lblCardInfo.Text = "Info: " & dev_des & CStr(iDInfo.wDeviceID) & vbCrLf & "ID:" & iCInfo.CardID
             Return True
         Catch ex As Exception
-            ' Exceptions end start-up with False and no message box.
+            ' Exceptions end start-up with False, reported and the window closed, as a driver error.
+            MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
+            Me.Close()
             Return False
         End Try
     End Function

@@ -36,6 +36,13 @@ Public Class DacTests
             m.btnStart.PerformClick()
             Assert.True(Dialogos.Esperar(Function() m.lblEstado.Text = "Estado: error de lectura en canal 4"))
             Assert.Equal("03.00", m.txtBateria.Text)
+            m.btnStart.PerformClick()
+
+            ' Hundredths that round up carry into the integer part.
+            UniDAQ.VoltiosCanal = {1, 1, 3.996F, 0, 2.5F}
+            m.btnStart.PerformClick()
+            Assert.True(Dialogos.Esperar(Function() m.lblEstado.Text = "Estado: conversión OK"))
+            Assert.Equal("04.00", m.txtVcc.Text)
         Finally
             UniDAQ.VoltiosCanal = Tabla
             m.btnStart.PerformClick()
