@@ -310,7 +310,8 @@ L1:
             ' Stop before the dialog if the form could not be turned into a parameter block.
             If iDatos Is Nothing Then MsgBox(ModLenguaje.mvarCadenasRecursos(323), MsgBoxStyle.Critical, "Error") : Exit Sub
             sfdGuardar.Filter = "Parametros|*.mf"
-            sfdGuardar.ShowDialog()
+            ' A cancelled dialog keeps the name of an earlier save in FileName, so only OK saves.
+            If sfdGuardar.ShowDialog() <> DialogResult.OK Then Exit Sub
             FicheroDestino = sfdGuardar.FileName
             If FicheroDestino = "" Then Exit Sub
 
@@ -328,14 +329,15 @@ L1:
                 FicheroDestino = Path.GetDirectoryName(FicheroDestino) & "\" & Path.GetFileNameWithoutExtension(FicheroDestino) & "_MF12.mf" '2.2.4
             End If
 
-            Dim sw As New IO.StreamWriter(FicheroDestino)
-            ' One decimal value per line, 256 lines: the format AbrirArchivoMF reads back. iDatos
-            ' must therefore hold at least 256 entries.
-            For f = 0 To 255
-                sw.WriteLine(iDatos(f))
-                lblEstadoComunicaciones.Text = CType(f, String)
-            Next
-            sw.Close()
+            Using sw As New IO.StreamWriter(FicheroDestino)
+                ' One decimal value per line, 256 lines: the format AbrirArchivoMF reads back. iDatos
+                ' must therefore hold at least 256 entries.
+                For f = 0 To 255
+                    sw.WriteLine(iDatos(f))
+                    lblEstadoComunicaciones.Text = CType(f, String)
+                Next
+                sw.Close()
+            End Using
             MsgBox(FicheroDestino & ControlChars.CrLf & ModLenguaje.mvarCadenasRecursos(204), MsgBoxStyle.Information)
             lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(204)
         Catch ex As Exception

@@ -61,6 +61,13 @@ Public Class FormularioTests
         Assert.Equal(256, Guardado.Length)
         Assert.Equal("60", Guardado(8))
         Assert.Equal("45", Guardado(48))
+
+        ' A later save that is cancelled writes nothing over that file.
+        f.nudIntensidadLed.Value = 70
+        Using d As New Dialogos()
+            f.btnGuardar.PerformClick()
+        End Using
+        Assert.Equal("60", File.ReadAllLines(Path.Combine(Carpeta, "nueva_MF12.mf"))(8))
     End Sub
 
     <Fact>
