@@ -1002,7 +1002,7 @@ Module ModPrincipal
 
                             .txtVMinFlotacion.Visible = True
                             .lblVMinFlotacion.Visible = True
-                            .lblVMinFlotacionUnidades.Visible = False
+                            .lblVMinFlotacionUnidades.Visible = True
 
                         End If
                         If ((Dato And OcultacionCliente) And 16) = 16 Then
@@ -1554,6 +1554,7 @@ Module ModPrincipal
                 frmPrincipal.lblEstadoComunicaciones.Text = ""
                 frmPrincipal.pbarEstadoComunicaciones.Visible = False
                 frmPrincipal.Cursor = Cursors.Default
+                HabilitarBotones(True)
                 Exit Sub
             End If
         End If
@@ -2201,12 +2202,15 @@ L1:
         Dim contadortramas As Integer        'Variable temporal donde se almacena la respuesta buscada
         Dim buscando As Boolean
 
-
+        ' A value that does not fit in a byte makes the assignment to trama(6) throw. L1 closes the
+        ' port and gives the buttons back.
+        On Error GoTo L1
         HabilitarBotones(False)
         DatosEscritura = PasarFormularioAvectorDatos()
 
         If DatosEscritura Is Nothing Then
             MsgBox("Error al interpretar los datos de configuración", MsgBoxStyle.Critical, "Error")
+            HabilitarBotones(True)
         Else
             With frmPrincipal
                 'Cargar trama de escritura
@@ -2225,7 +2229,7 @@ L1:
                     If ComprobarParametro(i) = True Then
                         trama(5) = i
                         ' DatosEscritura holds Long values, and each one must be 0 to 255 to fit
-                        ' in trama(6).
+                        ' in trama(6); any other value goes to L1.
                         trama(6) = DatosEscritura(i)
                         TramaR = EnviarTrama_esperarRespuesta(trama, 1)
 
@@ -2275,7 +2279,11 @@ L1:
             End With
         End If
 
-
+        Exit Sub
+L1:
+        DesconectarCom()
+        HabilitarBotones(True)
+        MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
     End Sub
 
     ''' <summary>
@@ -2326,7 +2334,8 @@ L1:
 
         Dim var As Decimal
 
-        var = CInt((Segundos * 20) + 0.5)
+        ' CInt already rounds to the nearest, so 1.55 s gives 31.
+        var = CInt(Segundos * 20)
 
         If var > 65535 Then var = 65535
 
@@ -2338,8 +2347,9 @@ L1:
     ''' Turns a lux value into the raw reading of the selected sensor table, without interpolation.
     ''' Luxes is clamped to 0..550. The band ends at the first Lux entry above Luxes, and the result
     ''' is the table value at the band's lower bound. With the normal table, 100 lux falls in the
-    ''' 100..105 band and gives ConvertidorLux(23) = 283. The result depends on mvarSensorLuz and
-    ''' mvarTipoSensor, and on InicializarVerctoresLux having run.
+    ''' 100..105 band and gives ConvertidorLux(23) = 283. 550, the last Lux entry, ends no band and
+    ''' gives the table's last value (840 on the normal table). The result depends on
+    ''' mvarSensorLuz and mvarTipoSensor, and on InicializarVerctoresLux having run.
     ''' </summary>
     Public Function ConvLuxAD(ByVal Luxes As Long) As Long
         Dim i As Integer
@@ -2362,6 +2372,7 @@ L1:
             Select Case mvarSensorLuz
                 Case Is = 0
                     If mvarTipoSensor = 3 Then
+                        Abajo = ConvertidorLuxFotodiodoHW3(52)
                         For i = 1 To 52
                             'Mirar en que tramo se encuentra
 
@@ -2376,6 +2387,7 @@ L1:
                         Resultado = Abajo
 
                     Else
+                        Abajo = ConvertidorLux(52)
                         For i = 1 To 52
                             'Mirar en que tramo se encuentra
 
@@ -2391,6 +2403,7 @@ L1:
                     End If
                 Case Is = 1 'Fotocelulas
                     If mvarTipoSensor = 1 Then
+                        Abajo = ConvertidorLuxFotocelulaFwx(52)
                         For i = 1 To 52
                             'Mirar en que tramo se encuentra
 
@@ -2404,6 +2417,7 @@ L1:
                         Next
                         Resultado = Abajo
                     Else
+                        Abajo = ConvertidorLuxFotocelula(52)
                         For i = 1 To 52
                             'Mirar en que tramo se encuentra
 
@@ -2442,6 +2456,9 @@ L1:
         Dim Proporcionn As Integer
         Dim Resultado As Long
 
+        ' A reading that no entry passes, such as 840 on the normal table or 442 on HW3, lies past
+        ' the last band and gives its top, 550 lux.
+        Abajo = Lux(52)
         Select Case mvarSensorLuz
             Case Is = 0
                 If mvarTipoSensor = 3 Then

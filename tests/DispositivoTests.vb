@@ -19,13 +19,18 @@ Public Class DispositivoTests
 
     <Fact>
     Public Sub LeerYEscribirLaBaliza()
+        ' An odd number of twentieths (1.55 s), and a light-off reading at the end of its table.
+        b.Parametros(5) = 31
+        b.Parametros(2) = 3
+        b.Parametros(3) = 72
         Using d As New Dialogos()
             Programa.Pulsar(f.btnLeer)
             Assert.Empty(d.Mensajes)
         End Using
         Assert.Equal(10D, f.nudLuzBalizaOn.Value)
         Assert.Equal("60", f.txtLuxONAD.Text)
-        Assert.Equal("1.50", f.txtOffsetSincronismo.Text)
+        Assert.Equal("1.55", f.txtOffsetSincronismo.Text)
+        Assert.Equal(550D, f.nudLuzBalizaOff.Value)
         Assert.Equal("14.42", f.txtVBoost.Text)
         Assert.Equal(-6D, f.nudAjusteFinoTensionBateria.Value)
         Assert.Equal("0.20", f.txtMinConsumoLed.Text)
@@ -48,7 +53,35 @@ Public Class DispositivoTests
         Assert.Equal({1, 58}, {CInt(b.Parametros(14)), CInt(b.Parametros(15))})
         Assert.Equal(250, b.Parametros(33))
         Assert.Equal(20, b.Parametros(45))
+        Assert.Equal(31, b.Parametros(5))
+        Assert.Equal({3, 72}, {CInt(b.Parametros(2)), CInt(b.Parametros(3))})
         Assert.DoesNotContain("*", f.tabDestellos.Text)
+    End Sub
+
+    <Fact>
+    Public Sub LeerOEscribirConErrorDejaLaVentanaUsable()
+        ' A read with a failed address that the user chooses not to go on with.
+        b.Averiadas.Add(8)
+        Using d As New Dialogos() With {.Respuesta = "No"}
+            Programa.Pulsar(f.btnLeer)
+            Assert.Single(d.Mensajes)
+        End Using
+        Assert.True(f.btnLeer.Enabled)
+
+        b.Averiadas.Clear()
+        Using d As New Dialogos()
+            Programa.Pulsar(f.btnLeer)
+            ' A value that is no number, then one too large for its bytes.
+            f.txtNumeroID.Text = "ID"
+            Programa.Pulsar(f.btnEscribir)
+            Assert.Equal(2, d.Mensajes.Count)
+            Assert.True(f.btnLeer.Enabled)
+            f.txtNumeroID.Text = "70000"
+            Programa.Pulsar(f.btnEscribir)
+            Assert.Equal(3, d.Mensajes.Count)
+        End Using
+        Assert.True(f.btnLeer.Enabled)
+        Assert.False(f.comActivo.IsOpen)
     End Sub
 
     <Fact>

@@ -21,9 +21,19 @@ Public Class Baliza
     Public ReadOnly Pautas(255) As Byte
     ''' <summary>The parameters kept as defaults by command 7; Nothing while none are kept.</summary>
     Public Defectos As Byte()
-    ''' <summary>The last firmware taken, and whether every check of its upload held.</summary>
+    ''' <summary>The last firmware taken whole, and whether every check of its upload held.</summary>
     Public Firmware As Byte()
     Public FirmwareCorrecto As Boolean
+    ''' <summary>
+    ''' Replies the bootloader gives in place of its own, once each and in order: to block number
+    ''' Bloque (1 for the first block since the header or a restart), Codigo 18 (send that block
+    ''' again) or 21 (start again from block 1), as a device that lost the block would.
+    ''' </summary>
+    Public ReadOnly Rechazos As New List(Of (Bloque As Integer, Codigo As Byte))
+    ''' <summary>What the bootloader sends when it is ready for an upload.</summary>
+    Public Saludo As String = "MF>" & vbCr
+    ''' <summary>Parameter addresses whose read is answered with 21, as damaged memory.</summary>
+    Public ReadOnly Averiadas As New HashSet(Of Integer)
     ''' <summary>A device in a fault state answers every frame with 21.</summary>
     Public Bloqueado As Boolean
     ''' <summary>Sends GPS debug text (after command 131, address 31) until the next frame.</summary>
@@ -47,6 +57,7 @@ Public Class Baliza
     Private MomentoRespuesta As Date
     Private LongitudFirmware As Integer
     Private Recibidos As Integer
+    Private ReadOnly Recibido As New List(Of Byte)
     Private Comprobacion As Byte
 
     Private Enum Fase
@@ -69,6 +80,7 @@ Public Class Baliza
             Array.Clear(Tabla, 0, Tabla.Length)
         Next
         Defectos = Nothing
+        Averiadas.Clear()
         For Each Linea In File.ReadAllLines(Datos)
             Dim Campos = Linea.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
             If Campos.Length < 2 OrElse Campos(0).StartsWith("#") Then Continue For
@@ -157,7 +169,7 @@ Public Class Baliza
             LineasGPS += 1
         ElseIf Not DepuracionGPS AndAlso Not Saludado AndAlso Estado = Fase.Tramas AndAlso (Now - UltimaActividad).TotalMilliseconds > 700 Then
             ' The bootloader's greeting, once the port has been open and silent for a while.
-            Enviar(Text.Encoding.ASCII.GetBytes("MF>" & vbCr))
+            Enviar(Text.Encoding.ASCII.GetBytes(Saludo))
             Saludado = True
             Estado = Fase.Cabecera
         End If
@@ -196,9 +208,9 @@ Public Class Baliza
                     End If
                     LongitudFirmware = Cabecera(8) * 65536 + Cabecera(9) * 256 + Cabecera(10)
                     Informar("firmware header " & Text.Encoding.ASCII.GetString(Cabecera, 0, 8) & ": " & LongitudFirmware & " bytes from address " & (Cabecera(11) * 65536 + Cabecera(12) * 256 + Cabecera(13)))
-                    Firmware = New Byte() {}
                     FirmwareCorrecto = True
                     Recibidos = 0
+                    Recibido.Clear()
                     Comprobacion = 255
                     Estado = Fase.Bloques
                     Enviar({6})
@@ -208,24 +220,37 @@ Public Class Baliza
                     Dim Bloque = Entrada.Skip(1).Take(Longitud).ToArray()
                     Dim Check = Entrada(Longitud + 1)
                     Entrada.RemoveRange(0, Longitud + 2)
-                    ' The check runs over every data byte since the first block.
+                    ' The check runs over every data byte of the blocks taken since the header.
+                    Dim Nueva = Comprobacion
                     For Each b In Bloque
-                        Comprobacion = Comprobacion Xor b
+                        Nueva = Nueva Xor b
                     Next
-                    Dim Correcto = (Check = Comprobacion)
-                    FirmwareCorrecto = FirmwareCorrecto And Correcto
-                    If Correcto Then
-                        Firmware = Firmware.Concat(Bloque).ToArray()
-                        Recibidos += Longitud
+                    FirmwareCorrecto = FirmwareCorrecto And Check = Nueva
+                    Dim Respuesta As Byte = If(Check = Nueva, CByte(6), CByte(18))
+                    If Rechazos.Count > 0 AndAlso Rechazos(0).Bloque = Recibidos \ 128 + 1 Then
+                        Respuesta = Rechazos(0).Codigo
+                        Rechazos.RemoveAt(0)
                     End If
+                    If Respuesta <> 6 Then Informar("firmware block " & (Recibidos \ 128 + 1) & " (" & Longitud & " bytes) -> " & Respuesta)
+                    Select Case Respuesta
+                        Case 6
+                            Comprobacion = Nueva
+                            Recibido.AddRange(Bloque)
+                            Recibidos += Longitud
+                            ' The upload ends with a short block, the remainder, which may be empty.
+                            If Longitud < 128 Then
+                                Firmware = Recibido.ToArray()
+                                Informar("firmware taken: " & Recibidos & " bytes of " & LongitudFirmware & ", every check " & If(FirmwareCorrecto, "good", "NOT good"))
+                                Estado = Fase.Tramas
+                            End If
+                        Case 21
+                            Comprobacion = 255
+                            Recibidos = 0
+                            Recibido.Clear()
+                    End Select
                     ' The tool empties its input right after the check byte, so the reply waits.
-                    RespuestaPendiente = If(Correcto, 6, 18)
+                    RespuestaPendiente = Respuesta
                     MomentoRespuesta = Now.AddMilliseconds(40)
-                    ' The upload ends with a short block, the remainder, which may be empty.
-                    If Longitud < 128 Then
-                        Informar("firmware taken: " & Recibidos & " bytes of " & LongitudFirmware & ", every check " & If(FirmwareCorrecto, "good", "NOT good"))
-                        Estado = Fase.Tramas
-                    End If
             End Select
         Loop
     End Sub
@@ -240,7 +265,7 @@ Public Class Baliza
         Else
             Select Case Comando
                 Case 1
-                    Respuesta = Parametros(Direccion)
+                    If Averiadas.Contains(Direccion) Then Resultado = 21 Else Respuesta = Parametros(Direccion)
                 Case 2
                     Parametros(Direccion) = Dato
                     Respuesta = Dato
