@@ -289,6 +289,7 @@ Partial Public Class frmPrincipal
 
       Dim I As Integer
       Dim Dato As Byte
+      Dim DatoPrevio As Byte
       Dim DatoRecibido As Byte
       Dim DireccionInicio As Long
       Dim Ruta As String
@@ -305,7 +306,7 @@ Partial Public Class frmPrincipal
       Dim Word0 As Byte
       Dim Word1 As Byte
 
-      Dim FicheroProgramaDescarga As System.IO.FileStream
+      Dim FicheroProgramaDescarga As System.IO.FileStream = Nothing
 
       Try
 
@@ -358,7 +359,7 @@ Partial Public Class frmPrincipal
          Next
 
 
-         If InStr(StrRespuesta, "MF") = 0 Then Exit Sub
+         If InStr(StrRespuesta, "MF") = 0 Then GoTo Fin
 
          Word0 = CByte(InStr("FM", StrRespuesta) + 2)
          Word1 = CByte(InStr("FM", StrRespuesta) + 3)
@@ -447,11 +448,14 @@ Partial Public Class frmPrincipal
                lblEstadoComunicaciones.Text = mvarCadenasRecursos(235) & Ruta
                FicheroProgramaDescarga = New System.IO.FileStream(Ruta, FileMode.Open, FileAccess.Read)
 
-               ' The check byte starts at 255 and is never reset between blocks. Each check byte
-               ' therefore covers every data byte sent since this point, not only its own block.
+               ' The check byte starts at 255 and is not reset between blocks. Each check byte
+               ' therefore covers every data byte the device has taken since this point, not only
+               ' its own block; a block sent again leaves it as it was before that block.
                Dato = 255
 
+PrimerBloque:
                For Bloque = 1 To Bloques
+                  DatoPrevio = Dato
                   comActivo.Write(New Byte() {CByte(LongitudBloque)}, 0, 1)
                   For I = 1 To LongitudBloque
                      DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
@@ -479,31 +483,39 @@ Partial Public Class frmPrincipal
                      Case 6
 
                      Case 18
-                        ' Lowering Bloque before Next sends the same block again. Descartados is
-                        ' never reset, so three such repeats are allowed across the whole upload,
-                        ' not three per block.
+                        ' Lowering Bloque before Next, and going back in the file, sends the same
+                        ' block again. Descartados is never reset, so three such repeats are
+                        ' allowed across the whole upload, not three per block.
                         Bloque -= 1
                         Descartados -= 1
                         If Descartados = 0 Then
                            lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
-                           Exit Sub
+                           GoTo Fin
                         End If
+                        FicheroProgramaDescarga.Seek(-LongitudBloque, SeekOrigin.Current)
+                        Dato = DatoPrevio
 
                      Case 21
-                        ' Setting Bloque to 0 makes Next restart at block 1. Reintentos is shared
-                        ' by the whole upload, so at most three restarts are allowed.
+                        ' Setting Bloque to 0 makes Next restart at block 1, from the start of the
+                        ' file. Reintentos is shared by the whole upload, so at most three restarts
+                        ' are allowed.
                         Bloque = 0
                         Reintentos -= 1
                         If Reintentos = 0 Then
                            lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
-                           Exit Sub
+                           GoTo Fin
                         End If
+                        FicheroProgramaDescarga.Seek(0, SeekOrigin.Begin)
+                        Dato = 255
                   End Select
 
                Next
 
                ' The remainder goes out as one final short block with its own length byte and
-               ' check byte. Its reply is handled with the same codes as a full block.
+               ' check byte. Its reply is handled with the same codes as a full block: 18 sends it
+               ' again and 21 starts again from block 1.
+UltimoBloque:
+               DatoPrevio = Dato
                comActivo.Write(New Byte() {CByte(RestoHasta128)}, 0, 1)
                For I = 1 To RestoHasta128
                   DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
@@ -533,36 +545,47 @@ Partial Public Class frmPrincipal
                      Descartados -= 1
                      If Descartados = 0 Then
                         lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
-                        Exit Sub
+                        GoTo Fin
                      End If
+                     FicheroProgramaDescarga.Seek(-RestoHasta128, SeekOrigin.Current)
+                     Dato = DatoPrevio
+                     GoTo UltimoBloque
 
                   Case 21
                      Bloque = 0
                      Reintentos -= 1
                      If Reintentos = 0 Then
                         lblEstadoComunicaciones.Text = mvarCadenasRecursos(237)
-                        Exit Sub
+                        GoTo Fin
                      End If
+                     FicheroProgramaDescarga.Seek(0, SeekOrigin.Begin)
+                     Dato = 255
+                     GoTo PrimerBloque
                End Select
                FicheroProgramaDescarga.Close()
 
                lblEstadoComunicaciones.Text = mvarCadenasRecursos(239)
 
             ' If the header is answered with 21, nothing is uploaded. The code falls through to
-            ' re-enable the buttons and close the port.
+            ' re-enable the buttons, show the failure and close the port.
             Case 21
 
          End Select
 
+Fin:
          Call HabilitarBotones(True)
-         lblEstadoComunicaciones.Text = mvarCadenasRecursos(239)
+         ' Only an upload whose last reply was 6 is reported as finished.
+         lblEstadoComunicaciones.Text = mvarCadenasRecursos(If(DatoRecepcion = 6, 239, 237))
          Call DesconectarCom()
 
 
       Catch ex As Exception
          Call HabilitarBotones(True)
+         Call DesconectarCom()
          MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
          Exit Sub
+      Finally
+         If FicheroProgramaDescarga IsNot Nothing Then FicheroProgramaDescarga.Close()
       End Try
 
    End Sub
