@@ -17,6 +17,7 @@ Public Class frmConsola
             If frmPrincipal.cmbListaPuertos.Text = "" Then
                 MsgBox(mvarCadenasRecursos(250))
                 Me.Close()
+                Exit Sub
             End If
             auxSerial.PortName = CType(frmPrincipal.cmbListaPuertos.SelectedItem, String)
             auxSerial.BaudRate = 9600
@@ -36,8 +37,9 @@ Public Class frmConsola
 
     Private Sub auxSerial_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles auxSerial.DataReceived
         ' ReadExisting returns only what is buffered now, so one message may be appended in
-        ' several pieces.
-        txtConsola.AppendText(auxSerial.ReadExisting())
+        ' several pieces. The event comes on a worker thread, so the text box is written on the
+        ' form's own thread.
+        txtConsola.BeginInvoke(New Action(Of String)(AddressOf txtConsola.AppendText), auxSerial.ReadExisting())
     End Sub
 
     Private Sub brnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brnBorrar.Click
