@@ -59,26 +59,28 @@ Public Class frmPautas
             Dim mvarCol As Integer
             Dim mvarFila As Integer
 
-            Dim openFileDialog1 As StreamReader = New StreamReader(My.Application.Info.DirectoryPath & "\user.bin")
+            Using openFileDialog1 As StreamReader = New StreamReader(My.Application.Info.DirectoryPath & "\user.bin")
 
-            ' The file holds 192 lines, 6 rows of 32 values in row order, one value per line.
-            ' Fewer lines make ReadLine return Nothing and end in the error box.
-            For mvarFila = 0 To 5
-                For mvarCol = 1 To 32
-                    mvarCadena = openFileDialog1.ReadLine
-                    If mvarCadena.Length = 0 Then mvarCadena = "0"
+                ' The file holds 192 lines, 6 rows of 32 values in row order, one value per line.
+                ' Fewer lines make ReadLine return Nothing and end in the error box, the file
+                ' closed.
+                For mvarFila = 0 To 5
+                    For mvarCol = 1 To 32
+                        mvarCadena = openFileDialog1.ReadLine
+                        If mvarCadena.Length = 0 Then mvarCadena = "0"
 
-                    ' Only values above 0 and up to 510 are shown. Empty lines, zero, negative and
-                    ' larger values load as blank cells.
-                    If CDec(mvarCadena) <= 0 Or CDec(mvarCadena) > 510 Then
-                        dgvPautas.Item(mvarCol, mvarFila).Value = ""
-                    Else
-                        dgvPautas.Item(mvarCol, mvarFila).Value = Format(CDec(mvarCadena), "#0.00")
-                    End If
-                Next mvarCol
-            Next mvarFila
+                        ' Only values above 0 and up to 510 are shown. Empty lines, zero, negative and
+                        ' larger values load as blank cells.
+                        If CDec(mvarCadena) <= 0 Or CDec(mvarCadena) > 510 Then
+                            dgvPautas.Item(mvarCol, mvarFila).Value = ""
+                        Else
+                            dgvPautas.Item(mvarCol, mvarFila).Value = Format(CDec(mvarCadena), "#0.00")
+                        End If
+                    Next mvarCol
+                Next mvarFila
 
-            openFileDialog1.Close()
+                openFileDialog1.Close()
+            End Using
 
             'Actualizar suma de valores al cargar
             ActualizarSumaValores()
@@ -98,17 +100,18 @@ Public Class frmPautas
             'Guardar pautas de destello en fichero
             Dim mvarCol As Integer
             Dim mvarFila As Integer
-            Dim saveFileDialog1 As StreamWriter = New StreamWriter(My.Application.Info.DirectoryPath & "\User.bin", False)
+            Using saveFileDialog1 As StreamWriter = New StreamWriter(My.Application.Info.DirectoryPath & "\User.bin", False)
 
-            For mvarFila = 0 To 5
-                For mvarCol = 1 To 32
-                    ' Every cell in columns 1 to 32 must already hold a value. Loading, Nuevo and
-                    ' a device read all assign every one of them.
-                    saveFileDialog1.WriteLine(dgvPautas.Item(mvarCol, mvarFila).Value.ToString)
-                Next mvarCol
-            Next mvarFila
+                For mvarFila = 0 To 5
+                    For mvarCol = 1 To 32
+                        ' A cell with no value yet, as when user.bin was missing, is saved as an
+                        ' empty line, which loads back as a blank cell.
+                        saveFileDialog1.WriteLine(CStr(dgvPautas.Item(mvarCol, mvarFila).Value))
+                    Next mvarCol
+                Next mvarFila
 
-            saveFileDialog1.Close()
+                saveFileDialog1.Close()
+            End Using
             MsgBox(mvarCadenasRecursos(260), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
         Catch ex As System.Exception
             MsgBox(Err.Description, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
@@ -344,10 +347,11 @@ Public Class frmPautas
                             Console.WriteLine("AuxSigosc: " & AuxSigosc)
 
                             ' Merging stops when the next pair's light value is nonzero and either
-                            ' the current light is 0 or neither current value is 255, or when the
-                            ' pair count is used up. Datos(i) and Datos(i + 1) are read ahead
-                            ' without being consumed.
-                            If (AuxSigluz <> 0 And pasos_cantidad = 0) Or (AuxSigluz <> 0 And (pasos_cantidad < 255 And Valor < 255)) Or j >= aux_ciclos Then
+                            ' the current light is 0, or neither current value is 255, or the
+                            ' current dark is not 0 (so 12.75 s light with 1 s dark ends its pair),
+                            ' or when the pair count is used up. Datos(i) and Datos(i + 1) are read
+                            ' ahead without being consumed.
+                            If (AuxSigluz <> 0 And pasos_cantidad = 0) Or (AuxSigluz <> 0 And (pasos_cantidad < 255 And Valor < 255)) Or (AuxSigluz <> 0 And Valor <> 0) Or j >= aux_ciclos Then
                                 saltarSiguiente = True
                             Else
                                 pasos_cantidad = AuxSigluz
@@ -411,6 +415,8 @@ Public Class frmPautas
 
         Catch ex As Exception
             frmPrincipal.pbarEstadoComunicaciones.Visible = False
+            Me.Cursor = Cursors.Default
+            DesconectarCom()
             MsgBox(Err.Description, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Error")
         End Try
 
@@ -454,9 +460,10 @@ Public Class frmPautas
                 Pasos = Pasos + 1
                 patron = 0
 
-                For i = 1 To 32 Step 2
+                For i = 1 To 30 Step 2
                     ' Column i is read as light and i + 1 as dark. A pair with either cell empty
-                    ' is skipped.
+                    ' is skipped. Column 32 holds the line number, so column 31 has no dark to
+                    ' pair with.
                     cadena1 = dgvPautas.Item(i, j).Value.ToString
                     cadena2 = dgvPautas.Item(i + 1, j).Value.ToString
 
@@ -540,7 +547,11 @@ Public Class frmPautas
             frmPrincipal.pbarEstadoComunicaciones.Visible = True
 
             'Abrir puerto de comunicaciones
-            Call ConectarCom()
+            If Not ConectarCom() Then
+                Me.Cursor = Cursors.Default
+                frmPrincipal.pbarEstadoComunicaciones.Visible = False
+                Exit Sub
+            End If
             'Escribir pautas en el dispositivo (comando 4)
             For i = 0 To 255
 
