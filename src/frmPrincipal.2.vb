@@ -761,6 +761,8 @@ Fin:
          Call DesconectarCom()
 
       Catch ex As Exception
+         Call DesconectarCom()
+         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
       End Try
    End Sub
 
@@ -807,6 +809,8 @@ Fin:
 
       Catch ex As Exception
          Me.Cursor = Cursors.Default
+         Call DesconectarCom()
+         MsgBox(Err.Description, MsgBoxStyle.Critical, "Error")
       End Try
 
 
