@@ -61,7 +61,7 @@ Public Class FirmwareTests
             b.Saludo = "MF>" & vbCr
         End Try
         Libres()
-        ' A block the device asks for three times more.
+        ' A block the device asks for again three times.
         b.Rechazos.AddRange({(2, 18), (2, 18), (2, 18)})
         Subir(New Byte(32767) {})
         Assert.Equal(BrilaLor.ModLenguaje.mvarCadenasRecursos(237), f.lblEstadoComunicaciones.Text)
