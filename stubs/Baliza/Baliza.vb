@@ -227,11 +227,12 @@ Public Class Baliza
                     Next
                     FirmwareCorrecto = FirmwareCorrecto And Check = Nueva
                     Dim Respuesta As Byte = If(Check = Nueva, CByte(6), CByte(18))
-                    If Rechazos.Count > 0 AndAlso Rechazos(0).Bloque = Recibidos \ 128 + 1 Then
+                    Dim Numero = Recibidos \ 128 + 1
+                    If Rechazos.Count > 0 AndAlso Rechazos(0).Bloque = Numero Then
                         Respuesta = Rechazos(0).Codigo
                         Rechazos.RemoveAt(0)
                     End If
-                    If Respuesta <> 6 Then Informar("firmware block " & (Recibidos \ 128 + 1) & " (" & Longitud & " bytes) -> " & Respuesta)
+                    If Respuesta <> 6 Then Informar("firmware block " & Numero & " (" & Longitud & " bytes) -> " & Respuesta)
                     Select Case Respuesta
                         Case 6
                             Comprobacion = Nueva
