@@ -49,7 +49,7 @@ Module ModComunicaciones
     Public Const PARAMETROSxDEFECTO As Byte = 7
     Public Const RESTAURARxDEFECTO As Byte = 8
     Public Const LECTURA_TABLA_OCULTACION As Byte = 128
-    Public Const LECTURA_TABLE_OCULTACION_CLIENTE As Byte = 129
+    Public Const LECTURA_TABLA_OCULTACION_CLIENTE As Byte = 129
     Public Const FABRICANTE As Byte = 130
     Public Const TEST_FABRICACION As Byte = 131
 
@@ -90,7 +90,7 @@ Module ModComunicaciones
                 ' the list.
                 If .comActivo.IsOpen Then Return True
                 If .cmbListaPuertos.Text = "" Then
-                    MsgBox(mvarCadenasRecursos(270), 64)
+                    MsgBox(mvarCadenasRecursos(270), MsgBoxStyle.Information)
                     Return False
                 End If
 
@@ -154,7 +154,7 @@ Module ModComunicaciones
         ResTrama.Eme = 77   'M
         ResTrama.Efe = 70   'F
         ResTrama.NumeroSerie = 0
-        ResTrama.Resultado = 21 'Error (NAK)
+        ResTrama.Resultado = INCORRECTO 'Error (NAK)
         ResTrama.Direccion = 0
         ResTrama.Dato = 0
         ResTrama.Checksum = 0
@@ -231,7 +231,7 @@ Module ModComunicaciones
                         'Error de dirección
                         Console.WriteLine("Error de dirección ")
 
-                        BrilaLor.VectorRes(POSRESULTADO) = Convert.ToByte(INCORRECTO)
+                        BrilaLor.VectorRes(POSRESULTADO) = INCORRECTO
 
                     End If
 
@@ -267,7 +267,7 @@ Module ModComunicaciones
 
                 Return True
             Else
-                MsgBox(mvarCadenasRecursos(2071), 64)
+                MsgBox(mvarCadenasRecursos(2071), MsgBoxStyle.Information)
                 Return False
             End If
 

@@ -746,7 +746,7 @@ Module ModPrincipal
                 trama(1) = 70 'Se introduce la cabecera y el comando
 
                 DescomponerEnteroBytes(NumSerie, trama(2), trama(3)) 'LSB de la direccion
-                trama(4) = 1
+                trama(4) = LECTURA_PARAMETROS
                 trama(5) = 0
                 trama(6) = 0
                 ' With command 1 this reads parameter 253, the same byte LeerMF12 later shows in
@@ -755,7 +755,7 @@ Module ModPrincipal
                 TramaR = EnviarTrama_esperarRespuesta(trama, 1)
                 ' No reply also selects HARD_NUEVO, so a device that ignores this request is
                 ' handled as new hardware.
-                If TramaR.Resultado = 6 Then 'Si el equipo ha recibido y responde con un ACK disparamos la lectura
+                If TramaR.Resultado = CORRECTO Then 'Si el equipo ha recibido y responde con un ACK disparamos la lectura
                     If TramaR.Dato >= 4 Then
                         mvarVersionHardware = HARD_NUEVO
                     Else
@@ -774,11 +774,11 @@ Module ModPrincipal
 
                     ' Bit 7 of device visibility byte 27 tells whether the device carries a client
                     ' table.
-                    trama(4) = 128
+                    trama(4) = LECTURA_TABLA_OCULTACION
                     trama(5) = 27
                     TramaR = EnviarTrama_esperarRespuesta(trama, 1)
 
-                    If TramaR.Resultado = 6 Then
+                    If TramaR.Resultado = CORRECTO Then
                         'si ha respondido se lee el byte de visibilidad de los parametros
                         Cadena = ""
 
@@ -805,12 +805,12 @@ Module ModPrincipal
                 If ((mvarVersionPrograma = VERSION_CLIENTE) And (mvarHayTablaVisibilidadCliente = True)) Then
 
 
-                    trama(4) = 129 ' se indica que se quiere leer a partir de la posición 32
+                    trama(4) = LECTURA_TABLA_OCULTACION_CLIENTE ' se indica que se quiere leer a partir de la posición 32
                     For H = 0 To 31 ' se procede a leer la tabla de visibilidad
                         trama(5) = H
                         TramaR2 = EnviarTrama_esperarRespuesta(trama, 1)
                         frmPrincipal.lblEstadoComunicaciones.Text = "Check : " & H
-                        If TramaR2.Resultado = 6 Then
+                        If TramaR2.Resultado = CORRECTO Then
 
                             'Si ha respondido se graba el parametro en la tabla
                             VectorOcultacionClientes(H) = TramaR2.Dato
@@ -841,11 +841,11 @@ Module ModPrincipal
                 ' narrows which controls are shown.
                 ReDim VectorOcultacion(31)
 
-                trama(4) = 128
+                trama(4) = LECTURA_TABLA_OCULTACION
                 For H = 0 To 31 ' se procede a leer la tabla de visibilidad
                     trama(5) = H
                     TramaR = EnviarTrama_esperarRespuesta(trama, 1)
-                    If TramaR.Resultado = 6 Then
+                    If TramaR.Resultado = CORRECTO Then
 
                         'Si ha respondido se graba el parametro en la tabla
                         VectorOcultacion(H) = TramaR.Dato
@@ -1507,7 +1507,7 @@ Module ModPrincipal
         trama(2) = 0
         trama(3) = 0
         ' Command 1 reads the address in trama(5); the reply's Dato is the stored byte.
-        trama(4) = 1
+        trama(4) = LECTURA_PARAMETROS
         trama(5) = 0
         trama(6) = 0
 
@@ -1519,12 +1519,12 @@ Module ModPrincipal
 
         For i = 0 To 255
             If ComprobarParametro(i) = True Then
-                TramaR.Resultado = 21
+                TramaR.Resultado = INCORRECTO
                 trama(5) = i
                 TramaR = EnviarTrama_esperarRespuesta(trama, 1)
 
 
-                If TramaR.Resultado = 6 Then
+                If TramaR.Resultado = CORRECTO Then
                     frmPrincipal.lblEstadoComunicaciones.Text = "Reading " & i
 
                     frmPrincipal.Refresh()
@@ -2220,7 +2220,7 @@ L1:
                 trama(2) = 0
                 trama(3) = 0
                 ' Command 2 stores trama(6) at the address in trama(5).
-                trama(4) = 2
+                trama(4) = ESCRITURA_PARAMETROS
                 trama(5) = 0
                 trama(6) = 0
 
@@ -2237,7 +2237,7 @@ L1:
                         ' Only a reply of 21 stops this loop; any other result goes on to the next
                         ' address. Exit For leaves only this loop, so addresses 254 and 255 are
                         ' still written.
-                        If TramaR.Resultado = 21 Then
+                        If TramaR.Resultado = INCORRECTO Then
                             .lblEstadoComunicaciones.Text = "Reading Error in data " & i
                             Beep()
                             Threading.Thread.Sleep(1000)
@@ -2257,7 +2257,7 @@ L1:
                         TramaR = EnviarTrama_esperarRespuesta(trama, 1)
 
 
-                        If TramaR.Resultado = 21 Then
+                        If TramaR.Resultado = INCORRECTO Then
                             .lblEstadoComunicaciones.Text = "Reading Error in data " & i
                             Beep()
                             Threading.Thread.Sleep(1000)

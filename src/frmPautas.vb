@@ -241,7 +241,7 @@ Public Class frmPautas
             Data(1) = Asc("F")
             Data(2) = 0
             Data(3) = 0
-            Data(4) = 3
+            Data(4) = LECTURA_DESTELLOS_USUARIO
             Data(5) = 0
             Data(6) = 0
 
@@ -263,7 +263,7 @@ Public Class frmPautas
                 frmPrincipal.pbarEstadoComunicaciones.Value = i
                 ' A result of 6 counts as success. On any other result the byte is stored as 0 and
                 ' counted as a read error.
-                If Resultado.Resultado = 6 Then
+                If Resultado.Resultado = CORRECTO Then
                     Datos(i) = CInt(Resultado.Dato)
                     Console.WriteLine("DatosModelo(" & i & ") = " & Datos(i))
                     frmPrincipal.lblEstadoComunicaciones.Text = mvarCadenasRecursos(8) & i
@@ -537,7 +537,7 @@ Public Class frmPautas
             Data(3) = 0
             ' Command 4 is the write command. Data(5) carries the address and Data(6) the byte to
             ' store.
-            Data(4) = 4
+            Data(4) = ESCRITURA_DESTELLOS_USUARIO
             Data(5) = 0
             Data(6) = 0
             Dim Resultado As TramaRecibida
@@ -568,7 +568,7 @@ Public Class frmPautas
                 ' slots go out as 0.
                 Data(6) = Datos(i)
                 Resultado = EnviarTrama_esperarRespuesta(Data, 1)
-                If (Resultado.Resultado <> 6) Then
+                If (Resultado.Resultado <> CORRECTO) Then
                     'Respuesta de error al escribir en el dispositivo
                     erroresEnvio = erroresEnvio + 1
                     frmPrincipal.lblEstadoComunicaciones.Text = mvarCadenasRecursos(263) & i

@@ -26,7 +26,7 @@ Partial Public Class frmPrincipal
          VectorTransmision(1) = 70 'F
          VectorTransmision(2) = 0 'direccion del maestro
          VectorTransmision(3) = 0 'direccion del esclavo
-         VectorTransmision(4) = 5 'comando de solicitud de parámetros
+         VectorTransmision(4) = VISUALIZACION_VALORES_INSTANTANEOS
          VectorTransmision(5) = 0 'parametro de solicitud
          VectorTransmision(6) = 0
 
@@ -223,7 +223,7 @@ Partial Public Class frmPrincipal
          VectorTransmision(1) = 70 'F
          VectorTransmision(2) = 0 'direccion del maestro
          VectorTransmision(3) = 0 'direccion del esclavo
-         VectorTransmision(4) = 2 'comando de solicitud de parámetros
+         VectorTransmision(4) = ESCRITURA_PARAMETROS
          VectorTransmision(5) = 0 'parametro de solicitud
          VectorTransmision(6) = 0
 
@@ -241,7 +241,7 @@ Partial Public Class frmPrincipal
             RespuestaRecibida = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
 
             ' A result of 6 is the acknowledgement code used throughout this form.
-            If RespuestaRecibida.Resultado <> 6 Then
+            If RespuestaRecibida.Resultado <> CORRECTO Then
                lblEstadoComunicaciones.Text = mvarCadenasRecursos(230) & CStr(I)
                Beep()
                ' The pause keeps the failing index visible for a second. Message 231 then replaces
@@ -604,8 +604,8 @@ Fin:
       Try
          ' The code 666 acts as a toggle. Double-clicking while it is active goes back to 999,
          ' removes the hidden tab and strips the title suffix.
-         If mvarVersionPrograma = 666 Then
-            mvarVersionPrograma = 999
+         If mvarVersionPrograma = VERSION_FABRICANTE Then
+            mvarVersionPrograma = VERSION_CLIENTE
             Me.tabVisualizacion.Parent = Nothing
             Me.Text = Me.Text.Replace(mvarCadenasRecursos(240), "")
          Else
@@ -613,8 +613,8 @@ Fin:
             mvarDato = InputBox(mvarCadenasRecursos(241), mvarCadenasRecursos(4))
             ' Non-numeric input makes CInt throw. The Catch then resets the code to 999 and hides
             ' the tab.
-            If CInt(mvarDato) = 666 Then
-               mvarVersionPrograma = 666
+            If CInt(mvarDato) = VERSION_FABRICANTE Then
+               mvarVersionPrograma = VERSION_FABRICANTE
                MsgBox(mvarCadenasRecursos(242), MsgBoxStyle.Information)
 
                Me.Text = Me.Text & mvarCadenasRecursos(240)
@@ -631,7 +631,7 @@ Fin:
 
          End If
       Catch ex As Exception
-         mvarVersionPrograma = 999
+         mvarVersionPrograma = VERSION_CLIENTE
          Me.tabVisualizacion.Parent = Nothing
 
       End Try
@@ -741,7 +741,7 @@ Fin:
          VectorTransmision(1) = 70 'F
          VectorTransmision(2) = 0 'direccion del maestro
          VectorTransmision(3) = 0 'direccion del esclavo
-         VectorTransmision(4) = 7 'comando de modificacion de parámetros
+         VectorTransmision(4) = PARAMETROSxDEFECTO
          VectorTransmision(5) = 0 'parametro de solicitud
          VectorTransmision(6) = 0
 
@@ -749,7 +749,7 @@ Fin:
 
          Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 2)
 
-         If Respuesta.Resultado = 6 Then
+         If Respuesta.Resultado = CORRECTO Then
             lblEstadoComunicaciones.Text = mvarCadenasRecursos(302)
             Call MsgBox((mvarCadenasRecursos(302)), MsgBoxStyle.Information)
          Else
@@ -777,7 +777,7 @@ Fin:
          VectorTransmision(1) = 70 'F
          VectorTransmision(2) = 0 'direccion del maestro
          VectorTransmision(3) = 0 'direccion del esclavo
-         VectorTransmision(4) = 8 'comando de modificacion de parámetros restaurar 
+         VectorTransmision(4) = RESTAURARxDEFECTO
          VectorTransmision(5) = 0 'parametro de solicitud
          VectorTransmision(6) = 0
 
@@ -788,7 +788,7 @@ Fin:
          Me.Cursor = Cursors.Default
 
          ' Result 2 gets its own message. Every other failure shares message 306.
-         If Respuesta.Resultado <> 6 Then
+         If Respuesta.Resultado <> CORRECTO Then
             If Respuesta.Resultado = 2 Then
                lblEstadoComunicaciones.Text = mvarCadenasRecursos(305)
                Call MsgBox((mvarCadenasRecursos(305)), MsgBoxStyle.Information)

@@ -407,13 +407,13 @@ L1:
             TramaLocal(1) = 70
             TramaLocal(2) = 0
             TramaLocal(3) = 0
-            TramaLocal(4) = 6
+            TramaLocal(4) = TELEMANDO
             TramaLocal(5) = 1
             TramaLocal(6) = 0
             ' The port is opened for each command and closed on both the success and error paths,
             ' so it is not left held.
             ConectarCom()
-            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = 6 Then 'Es un ACK ?
+            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = CORRECTO Then 'Es un ACK ?
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(206)
             Else
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(207)
@@ -435,11 +435,11 @@ L1:
             TramaLocal(1) = 70
             TramaLocal(2) = 0
             TramaLocal(3) = 0
-            TramaLocal(4) = 6
+            TramaLocal(4) = TELEMANDO
             TramaLocal(5) = 0
             TramaLocal(6) = 0
             ConectarCom()
-            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = 6 Then 'Es un ACK ?
+            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = CORRECTO Then 'Es un ACK ?
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(208)
             Else
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(209)
@@ -458,7 +458,7 @@ L1:
         TramaLocal(1) = 70
         TramaLocal(2) = 0
         TramaLocal(3) = 0
-        TramaLocal(4) = 6
+        TramaLocal(4) = TELEMANDO
         TramaLocal(5) = 3
         TramaLocal(6) = 1
         Dim tmp1 As TramaRecibida
@@ -466,7 +466,7 @@ L1:
         tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
         ' The port is closed before any message box, so it is free while the dialog is shown.
         DesconectarCom()
-        If tmp1.Resultado = 6 Then 'Es un ACK ?
+        If tmp1.Resultado = CORRECTO Then 'Es un ACK ?
             lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(210)
             MsgBox(ModLenguaje.mvarCadenasRecursos(212), MsgBoxStyle.Information, Nothing)
         Else
@@ -482,11 +482,11 @@ L1:
             TramaLocal(1) = 70
             TramaLocal(2) = 0
             TramaLocal(3) = 0
-            TramaLocal(4) = 6
+            TramaLocal(4) = TELEMANDO
             TramaLocal(5) = 1
             TramaLocal(6) = 1
             ConectarCom()
-            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = 6 Then 'Es un ACK ?
+            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = CORRECTO Then 'Es un ACK ?
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(214)
             Else
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(215)
@@ -505,11 +505,11 @@ L1:
             TramaLocal(1) = 70
             TramaLocal(2) = 0
             TramaLocal(3) = 0
-            TramaLocal(4) = 6
+            TramaLocal(4) = TELEMANDO
             TramaLocal(5) = 1
             TramaLocal(6) = 2
             ConectarCom()
-            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = 6 Then 'Es un ACK ?
+            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = CORRECTO Then 'Es un ACK ?
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(216)
             Else
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(217)
@@ -534,13 +534,13 @@ L1:
 
             ' Two steps on the same frame: command 131 with byte 5 = 0, and then, only after an
             ' ACK, byte 5 = 31. The console opens only if both steps are acknowledged.
-            TramaLocal(4) = 131
+            TramaLocal(4) = TEST_FABRICACION
             TramaLocal(5) = 0
             TramaLocal(6) = 1
             ConectarCom()
 
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
-            If tmp1.Resultado <> 6 Then 'Es un NACK ?
+            If tmp1.Resultado <> CORRECTO Then 'Es un NACK ?
                 MsgBox(ModLenguaje.mvarCadenasRecursos(218), MsgBoxStyle.Information, Nothing)
                 DesconectarCom()
                 Exit Sub
@@ -550,7 +550,7 @@ L1:
             TramaLocal(5) = 31
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
             DesconectarCom()
-            If tmp1.Resultado = 6 Then 'Es un ACK
+            If tmp1.Resultado = CORRECTO Then 'Es un ACK
                 MsgBox(ModLenguaje.mvarCadenasRecursos(219), MsgBoxStyle.Information, Nothing)
                 frmConsola.Show()
             Else
@@ -570,11 +570,11 @@ L1:
             TramaLocal(1) = 70
             TramaLocal(2) = 0
             TramaLocal(3) = 0
-            TramaLocal(4) = 6
+            TramaLocal(4) = TELEMANDO
             TramaLocal(5) = 2
             TramaLocal(6) = 0
             ConectarCom()
-            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = 6 Then 'Es un ACK ?
+            If EnviarTrama_esperarRespuesta(TramaLocal, 1).Resultado = CORRECTO Then 'Es un ACK ?
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(221)
             Else
                 lblEstadoComunicaciones.Text = ModLenguaje.mvarCadenasRecursos(222)
@@ -615,7 +615,7 @@ L1:
             TramaLocal(3) = 0
             ' Byte 4 = 5 reads a measurement, and byte 5 is the register index. Each 16-bit value
             ' takes two requests, high byte first.
-            TramaLocal(4) = 5
+            TramaLocal(4) = VISUALIZACION_VALORES_INSTANTANEOS
 
             TramaLocal(6) = 0
 
