@@ -188,7 +188,7 @@ Module ModLenguaje
         ' The console window uses 177 to 179 and the flash-pattern window uses 182 to 188.
         With frmConsola
             .btnSalir.Text = mvarCadenasRecursos(177)
-            .brnBorrar.Text = mvarCadenasRecursos(178)
+            .btnBorrar.Text = mvarCadenasRecursos(178)
             .Text = mvarCadenasRecursos(179)
         End With
 
@@ -321,7 +321,7 @@ Module ModLenguaje
 
         Try
             Dim intContador As Integer = 0
-            Dim NumeroRecursos() As String
+            Dim Lineas() As String
             Dim DatosFila() As String
             Dim DatosArchivo As String = ""
 
@@ -336,14 +336,14 @@ Module ModLenguaje
 
             ' Lines must be separated by CR LF. With bare LF the whole file is one line with
             ' several tabs, so no entry is taken and the function still returns True.
-            NumeroRecursos = Split(DatosArchivo, vbCrLf)
-            If NumeroRecursos.Length = 0 Then
+            Lineas = Split(DatosArchivo, vbCrLf)
+            If Lineas.Length = 0 Then
                 Return False
             End If
 
-            For i As Integer = 0 To NumeroRecursos.Length - 1
+            For i As Integer = 0 To Lineas.Length - 1
 
-                DatosFila = Split(NumeroRecursos(i), vbTab)
+                DatosFila = Split(Lineas(i), vbTab)
 
                 ' Only lines with exactly one tab, as "number<TAB>text", are used. Blank lines and
                 ' lines with extra tabs are ignored.

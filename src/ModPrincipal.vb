@@ -194,7 +194,7 @@ Module ModPrincipal
     ''' entries are equal, a value does not survive a round trip: on ConvertidorLuxFotocelula, 85
     ''' lux gives 95, and 95 reads back as 90.
     ''' </summary>
-    Public Sub InicializarVerctoresLux()
+    Public Sub InicializarVectoresLux()
         'Carga las tablas de correspondencia entre luxes y AD
         Lux(0) = 0
         ConvertidorLux(0) = 0
@@ -1491,7 +1491,7 @@ Module ModPrincipal
         Dim TramaR As TramaRecibida
         Dim i As Integer
         Dim x As Byte 'Valor de escritura temporal de dato
-        Dim ErrorConsecutivosLectura As Integer
+        Dim ErroresLectura As Integer
         Dim DatosRecibidos() As Byte
 
         ReDim DatosRecibidos(256)
@@ -1515,7 +1515,7 @@ Module ModPrincipal
         frmPrincipal.pbarEstadoComunicaciones.Visible = True
 
         'LECTURA 1:   0 a 255
-        ErrorConsecutivosLectura = 0
+        ErroresLectura = 0
 
         For i = 0 To 255
             If ComprobarParametro(i) = True Then
@@ -1533,8 +1533,7 @@ Module ModPrincipal
 
                     DatosRecibidos(i) = TramaR.Dato
                 Else
-                    ' Counts every failed read in the loop, consecutive or not.
-                    ErrorConsecutivosLectura = ErrorConsecutivosLectura + 1
+                    ErroresLectura = ErroresLectura + 1
                     frmPrincipal.lblEstadoComunicaciones.Text = "Reading Error in " & i
 
                     frmPrincipal.Refresh()
@@ -1547,10 +1546,10 @@ Module ModPrincipal
         DesconectarCom() 'cerrar el puerto de comunicación
         frmPrincipal.lblEstadoComunicaciones.Text = "Procesando..."
 
-        If ErrorConsecutivosLectura > 0 Then
+        If ErroresLectura > 0 Then
             'Mostrar mensaje para poder decidir si salir.
             frmPrincipal.Cursor = Cursors.Default
-            If MsgBox(ErrorConsecutivosLectura & " errores de lectura se han producido. ¿Desea continuar?", MsgBoxStyle.YesNo, "") = MsgBoxResult.No Then
+            If MsgBox(ErroresLectura & " errores de lectura se han producido. ¿Desea continuar?", MsgBoxStyle.YesNo, "") = MsgBoxResult.No Then
                 frmPrincipal.lblEstadoComunicaciones.Text = ""
                 frmPrincipal.pbarEstadoComunicaciones.Visible = False
                 frmPrincipal.Cursor = Cursors.Default
@@ -1796,7 +1795,7 @@ Module ModPrincipal
         On Error Resume Next
         ' Called directly, with Nothing for sender and e, so it runs even when the CheckState just
         ' set did not change.
-        frmPrincipal.chkGPSactivo_CheckedChanged(Nothing, Nothing)
+        frmPrincipal.chkSincronismoGPS_CheckedChanged(Nothing, Nothing)
 
         frmPrincipal.nudMaxGPSOn.Value = DatosRecibidos(59)
         frmPrincipal.nudMaxGPSOff.Value = (DatosRecibidos(60) * 256) + DatosRecibidos(61)
@@ -2349,7 +2348,7 @@ L1:
     ''' is the table value at the band's lower bound. With the normal table, 100 lux falls in the
     ''' 100..105 band and gives ConvertidorLux(23) = 283. 550, the last Lux entry, ends no band and
     ''' gives the table's last value (840 on the normal table). The result depends on
-    ''' mvarSensorLuz and mvarTipoSensor, and on InicializarVerctoresLux having run.
+    ''' mvarSensorLuz and mvarTipoSensor, and on InicializarVectoresLux having run.
     ''' </summary>
     Public Function ConvLuxAD(ByVal Luxes As Long) As Long
         Dim i As Integer

@@ -27,7 +27,7 @@ Partial Class frmConsola
         Me.btnSalir = New System.Windows.Forms.Button
         Me.txtConsola = New System.Windows.Forms.TextBox
         Me.auxSerial = New System.IO.Ports.SerialPort(Me.components)
-        Me.brnBorrar = New System.Windows.Forms.Button
+        Me.btnBorrar = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'btnSalir
@@ -52,22 +52,22 @@ Partial Class frmConsola
         'auxSerial
         '
         '
-        'brnBorrar
+        'btnBorrar
         '
-        Me.brnBorrar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.brnBorrar.Location = New System.Drawing.Point(12, 351)
-        Me.brnBorrar.Name = "brnBorrar"
-        Me.brnBorrar.Size = New System.Drawing.Size(75, 23)
-        Me.brnBorrar.TabIndex = 2
-        Me.brnBorrar.Text = "Borrar"
-        Me.brnBorrar.UseVisualStyleBackColor = True
+        Me.btnBorrar.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.btnBorrar.Location = New System.Drawing.Point(12, 351)
+        Me.btnBorrar.Name = "btnBorrar"
+        Me.btnBorrar.Size = New System.Drawing.Size(75, 23)
+        Me.btnBorrar.TabIndex = 2
+        Me.btnBorrar.Text = "Borrar"
+        Me.btnBorrar.UseVisualStyleBackColor = True
         '
         'frmConsola
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(741, 384)
-        Me.Controls.Add(Me.brnBorrar)
+        Me.Controls.Add(Me.btnBorrar)
         Me.Controls.Add(Me.txtConsola)
         Me.Controls.Add(Me.btnSalir)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -82,5 +82,5 @@ Partial Class frmConsola
     Friend WithEvents btnSalir As System.Windows.Forms.Button
     Friend WithEvents txtConsola As System.Windows.Forms.TextBox
     Friend WithEvents auxSerial As System.IO.Ports.SerialPort
-    Friend WithEvents brnBorrar As System.Windows.Forms.Button
+    Friend WithEvents btnBorrar As System.Windows.Forms.Button
 End Class

@@ -42,7 +42,7 @@ Public Class frmConsola
         txtConsola.BeginInvoke(New Action(Of String)(AddressOf txtConsola.AppendText), auxSerial.ReadExisting())
     End Sub
 
-    Private Sub brnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brnBorrar.Click
+    Private Sub btnBorrar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrar.Click
         txtConsola.Text = ""
     End Sub
 End Class

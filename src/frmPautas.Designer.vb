@@ -67,7 +67,7 @@ Partial Class frmPautas
         Me.cTotal = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.c1D = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.c1O = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.cD2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.c2D = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.c2O = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.c3D = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.c3O = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -175,7 +175,7 @@ Partial Class frmPautas
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dgvPautas.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.dgvPautas.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgvPautas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.cTotal, Me.c1D, Me.c1O, Me.cD2, Me.c2O, Me.c3D, Me.c3O, Me.c4D, Me.c4O, Me.c5D, Me.c5O, Me.c6D, Me.c6O, Me.c7D, Me.c7O, Me.c8D, Me.c8O, Me.c9D, Me.c9O, Me.c10D, Me.c10O, Me.c11D, Me.c11O, Me.c12D, Me.c12O, Me.c13D, Me.c13O, Me.c14D, Me.c14O, Me.c15D, Me.c16D, Me.c16O, Me.colNumDestello})
+        Me.dgvPautas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.cTotal, Me.c1D, Me.c1O, Me.c2D, Me.c2O, Me.c3D, Me.c3O, Me.c4D, Me.c4O, Me.c5D, Me.c5O, Me.c6D, Me.c6O, Me.c7D, Me.c7O, Me.c8D, Me.c8O, Me.c9D, Me.c9O, Me.c10D, Me.c10O, Me.c11D, Me.c11O, Me.c12D, Me.c12O, Me.c13D, Me.c13O, Me.c14D, Me.c14O, Me.c15D, Me.c16D, Me.c16O, Me.colNumDestello})
         DataGridViewCellStyle29.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle29.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle29.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -239,19 +239,19 @@ Partial Class frmPautas
         Me.c1O.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.c1O.Width = 50
         '
-        'cD2
+        'c2D
         '
         DataGridViewCellStyle4.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle4.Format = "N2"
         DataGridViewCellStyle4.NullValue = Nothing
-        Me.cD2.DefaultCellStyle = DataGridViewCellStyle4
-        Me.cD2.FillWeight = 50.0!
-        Me.cD2.HeaderText = "2D"
-        Me.cD2.MinimumWidth = 50
-        Me.cD2.Name = "cD2"
-        Me.cD2.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.cD2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.cD2.Width = 50
+        Me.c2D.DefaultCellStyle = DataGridViewCellStyle4
+        Me.c2D.FillWeight = 50.0!
+        Me.c2D.HeaderText = "2D"
+        Me.c2D.MinimumWidth = 50
+        Me.c2D.Name = "c2D"
+        Me.c2D.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.c2D.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.c2D.Width = 50
         '
         'c2O
         '
@@ -685,7 +685,7 @@ Partial Class frmPautas
     Friend WithEvents cTotal As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents c1D As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents c1O As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents cD2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents c2D As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents c2O As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents c3D As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents c3O As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -59,14 +59,14 @@ Public Class frmPautas
             Dim mvarCol As Integer
             Dim mvarFila As Integer
 
-            Using openFileDialog1 As StreamReader = New StreamReader(My.Application.Info.DirectoryPath & "\user.bin")
+            Using Lector As StreamReader = New StreamReader(My.Application.Info.DirectoryPath & "\user.bin")
 
                 ' The file holds 192 lines, 6 rows of 32 values in row order, one value per line.
                 ' Fewer lines make ReadLine return Nothing and end in the error box, the file
                 ' closed.
                 For mvarFila = 0 To 5
                     For mvarCol = 1 To 32
-                        mvarCadena = openFileDialog1.ReadLine
+                        mvarCadena = Lector.ReadLine
                         If mvarCadena.Length = 0 Then mvarCadena = "0"
 
                         ' Only values above 0 and up to 510 are shown. Empty lines, zero, negative and
@@ -79,7 +79,7 @@ Public Class frmPautas
                     Next mvarCol
                 Next mvarFila
 
-                openFileDialog1.Close()
+                Lector.Close()
             End Using
 
             'Actualizar suma de valores al cargar
@@ -100,17 +100,17 @@ Public Class frmPautas
             'Guardar pautas de destello en fichero
             Dim mvarCol As Integer
             Dim mvarFila As Integer
-            Using saveFileDialog1 As StreamWriter = New StreamWriter(My.Application.Info.DirectoryPath & "\User.bin", False)
+            Using Escritor As StreamWriter = New StreamWriter(My.Application.Info.DirectoryPath & "\User.bin", False)
 
                 For mvarFila = 0 To 5
                     For mvarCol = 1 To 32
                         ' A cell with no value yet, as when user.bin was missing, is saved as an
                         ' empty line, which loads back as a blank cell.
-                        saveFileDialog1.WriteLine(CStr(dgvPautas.Item(mvarCol, mvarFila).Value))
+                        Escritor.WriteLine(CStr(dgvPautas.Item(mvarCol, mvarFila).Value))
                     Next mvarCol
                 Next mvarFila
 
-                saveFileDialog1.Close()
+                Escritor.Close()
             End Using
             MsgBox(mvarCadenasRecursos(260), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
         Catch ex As System.Exception
@@ -396,8 +396,8 @@ Public Class frmPautas
                 dgvPautas("colNumDestello", l).Value = mvarNumDestello
                 col_Paso = col_Paso + 2
                 ' Blanks the duration columns after the last decoded pair, up to column 31.
-                For network As Integer = col_Paso To 31
-                    dgvPautas(network, l).Value = ""
+                For columna As Integer = col_Paso To 31
+                    dgvPautas(columna, l).Value = ""
                     frmPrincipal.pbarEstadoComunicaciones.Increment(1)
                 Next
             Next
@@ -438,9 +438,9 @@ Public Class frmPautas
 
             Dim pasos_ptro As Integer
             Dim patron As Byte
-            Dim segundos_ptro As Integer
+            Dim linea_ptro As Integer
 
-            segundos_ptro = 0
+            linea_ptro = 0
             pasos_ptro = 0
             patron = 0
 
@@ -451,7 +451,7 @@ Public Class frmPautas
             'Creacion de patrones de destello ****************************************************************
             For j = 0 To 5
                 'Carga los pasos de luz/oscuridad para crear los patrones de destello
-                segundos_ptro = Pasos
+                linea_ptro = Pasos
                 ' Each row reserves two header slots, the line number and then the pair count.
                 ' They are filled after the row's pairs have been counted.
                 Pasos = Pasos + 1
@@ -517,7 +517,7 @@ Public Class frmPautas
 
                 If patron > 0 Then
                     Datos(pasos_ptro) = patron
-                    Datos(segundos_ptro) = numLinea
+                    Datos(linea_ptro) = numLinea
                     numLinea = numLinea + 1 'Incrementar el indicativo de patrón
                 Else
                     'No hay pasos, regresar el apuntador para que se sobrescriba

@@ -59,15 +59,15 @@ Partial Public Class frmPrincipal
         'Procedimiento que después de leer los parámetros de hardware y software del
         'sistema se encarga de eliminar los asteriscos que indican que estos parámetros
         'todavía no han sido guardados en el sistema
-        Dim CadenaLeida As Object
+        Dim Pagina As Object
 
         Try
 
 
-            For Each CadenaLeida In tabPrincipal.TabPages
+            For Each Pagina In tabPrincipal.TabPages
                 ' Removes both markers, so "**Destellos**" becomes "Destellos" again.
-                CadenaLeida.text = Replace(CadenaLeida.text, "**", "")
-            Next CadenaLeida
+                Pagina.text = Replace(Pagina.text, "**", "")
+            Next Pagina
 
         Catch ex As Exception
 
@@ -89,7 +89,7 @@ Partial Public Class frmPrincipal
     ''' <summary>
     ''' Same unsaved marker, for the remote control tab.
     ''' </summary>
-    Private Sub nudTemporizacionExterna1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudTemporizacionExterna1.ValueChanged, nudTemporizacionExterna2.ValueChanged, cmbTipoExterna1.SelectedIndexChanged, cmbTipoExterna2.SelectedIndexChanged, cmbReposoExterna1.SelectedIndexChanged, cmbReposoExterna2.SelectedIndexChanged
+    Private Sub Telemando_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudTemporizacionExterna1.ValueChanged, nudTemporizacionExterna2.ValueChanged, cmbTipoExterna1.SelectedIndexChanged, cmbTipoExterna2.SelectedIndexChanged, cmbReposoExterna1.SelectedIndexChanged, cmbReposoExterna2.SelectedIndexChanged
         If InStr(tabTelemando.Text, "*") = 0 Then
             tabTelemando.Text = "**" + tabTelemando.Text + "**"
         End If

@@ -290,7 +290,7 @@ Partial Public Class frmPrincipal
       Dim I As Integer
       Dim Dato As Byte
       Dim DatoPrevio As Byte
-      Dim DatoRecibido As Byte
+      Dim DatoEnviado As Byte
       Dim DireccionInicio As Long
       Dim Ruta As String
       Dim StrRespuesta As String
@@ -369,63 +369,63 @@ Partial Public Class frmPrincipal
          ' Each is folded by XOR into Dato, which starts at 255, and the result is sent last as
          ' the check byte.
          Dato = 255
-         DatoRecibido = CByte(Asc("T"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("T"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("E"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("E"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("C"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("C"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("N"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("N"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("O"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("O"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("S"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("S"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("E"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("E"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(Asc("L"))
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(Asc("L"))
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
          ' The length goes out as three bytes, high byte first. 32768 (&H8000) is sent as 0, 128,
          ' 0.
-         DatoRecibido = CByte((LongitudPrograma And 16711680) \ 65536)
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte((LongitudPrograma And 16711680) \ 65536)
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte((LongitudPrograma And 65280) \ 256)
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte((LongitudPrograma And 65280) \ 256)
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(LongitudPrograma And 255)
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(LongitudPrograma And 255)
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte((DireccionInicio And 16711680) \ 65536)
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte((DireccionInicio And 16711680) \ 65536)
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte((DireccionInicio And 65280) \ 256)
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte((DireccionInicio And 65280) \ 256)
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
-         DatoRecibido = CByte(DireccionInicio And 255)
-         Dato = Dato Xor DatoRecibido
-         comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
+         DatoEnviado = CByte(DireccionInicio And 255)
+         Dato = Dato Xor DatoEnviado
+         comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
 
          comActivo.Write(New Byte() {Dato}, 0, 1)
 
@@ -458,9 +458,9 @@ PrimerBloque:
                   DatoPrevio = Dato
                   comActivo.Write(New Byte() {CByte(LongitudBloque)}, 0, 1)
                   For I = 1 To LongitudBloque
-                     DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
-                     comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
-                     Dato = Dato Xor DatoRecibido
+                     DatoEnviado = CByte(FicheroProgramaDescarga.ReadByte())
+                     comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
+                     Dato = Dato Xor DatoEnviado
                      Call System.Threading.Thread.Sleep(1)
                   Next
 
@@ -518,9 +518,9 @@ UltimoBloque:
                DatoPrevio = Dato
                comActivo.Write(New Byte() {CByte(RestoHasta128)}, 0, 1)
                For I = 1 To RestoHasta128
-                  DatoRecibido = CByte(FicheroProgramaDescarga.ReadByte())
-                  comActivo.Write(New Byte() {DatoRecibido}, 0, 1)
-                  Dato = Dato Xor DatoRecibido
+                  DatoEnviado = CByte(FicheroProgramaDescarga.ReadByte())
+                  comActivo.Write(New Byte() {DatoEnviado}, 0, 1)
+                  Dato = Dato Xor DatoEnviado
                   Call System.Threading.Thread.Sleep(1)
                Next
 
@@ -609,11 +609,11 @@ Fin:
             Me.tabVisualizacion.Parent = Nothing
             Me.Text = Me.Text.Replace(mvarCadenasRecursos(240), "")
          Else
-            Dim mvarDato As String
-            mvarDato = InputBox(mvarCadenasRecursos(241), mvarCadenasRecursos(4))
+            Dim Codigo As String
+            Codigo = InputBox(mvarCadenasRecursos(241), mvarCadenasRecursos(4))
             ' Non-numeric input makes CInt throw. The Catch then resets the code to 999 and hides
             ' the tab.
-            If CInt(mvarDato) = VERSION_FABRICANTE Then
+            If CInt(Codigo) = VERSION_FABRICANTE Then
                mvarVersionPrograma = VERSION_FABRICANTE
                MsgBox(mvarCadenasRecursos(242), MsgBoxStyle.Information)
 
@@ -649,7 +649,7 @@ Fin:
       frmDAC.Show()
    End Sub
 
-   Sub chkGPSactivo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSincronismoGPS.CheckedChanged
+   Sub chkSincronismoGPS_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSincronismoGPS.CheckedChanged
       Try
          If chkSincronismoGPS.CheckState = CheckState.Checked Then
             Me.nudMaxGPSOn.Enabled = True

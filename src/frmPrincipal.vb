@@ -19,7 +19,7 @@ Partial Public Class frmPrincipal
         ' Joined only now, so that showing the saved language neither reloads it nor saves the
         ' settings again.
         AddHandler ComboIdioma.SelectedIndexChanged, AddressOf ComboIdioma_SelectedIndexChanged
-        InicializarVerctoresLux()
+        InicializarVectoresLux()
         If mvarVersionPrograma <> VERSION_FABRICANTE Then tabVisualizacion.Parent = Nothing
     End Sub
 
@@ -234,7 +234,7 @@ Partial Public Class frmPrincipal
         If num(58) = 1 Then chkSincronismoGPS.CheckState = System.Windows.Forms.CheckState.Checked Else chkSincronismoGPS.CheckState = System.Windows.Forms.CheckState.Unchecked
         ' The handler is called directly with no sender or event arguments, so it must not depend
         ' on them.
-        chkGPSactivo_CheckedChanged(Nothing, Nothing)
+        chkSincronismoGPS_CheckedChanged(Nothing, Nothing)
         nudMaxGPSOn.Value = CType(num(59), Decimal)
         nudMaxGPSOff.Value = CType(num(60) * 256 + CType(num(61), Long), Decimal)
         nudMinSatelites.Value = CType(num(62), Decimal)
@@ -397,7 +397,7 @@ L1:
 #End Region
 
 #Region "Rutinas de test"
-    Private Sub CForzarApagado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForzarApagado.Click
+    Private Sub btnForzarApagado_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnForzarApagado.Click
         Try
             ' The frame is bytes 0 to 7, and byte 7 stays 0. Byte 4 = 6 selects a test command and
             ' byte 5 selects which test. With byte 5 = 1, byte 6 picks off (0), on (1) or

@@ -10,7 +10,7 @@ Public Class ArranqueTests
         Assert.Equal("Nuevo", Forms.frmPautas.btnNuevo.Text)
         Assert.True(BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("english"))
         Assert.Equal("Read beacon", Forms.frmPrincipal.btnLeer.Text)
-        Assert.Equal("Clear", Forms.frmConsola.brnBorrar.Text)
+        Assert.Equal("Clear", Forms.frmConsola.btnBorrar.Text)
         Assert.Equal("Night dimming", Forms.frmPrincipal.cmbFuncionalidad.Items(1))
         Assert.False(BrilaLor.ModLenguaje.Carga_Fichero_De_Lenguaje("klingon"))
 

@@ -170,7 +170,7 @@ Public Class DispositivoTests
         End Using
         Dim Consola = Forms.frmConsola
         Assert.True(Dialogos.Esperar(Function() Consola.txtConsola.Text.Contains("$GPRMC")))
-        Consola.brnBorrar.PerformClick()
+        Consola.btnBorrar.PerformClick()
         Assert.Equal("", Consola.txtConsola.Text)
         Consola.btnSalir.PerformClick()
         Assert.False(Consola.auxSerial.IsOpen)
