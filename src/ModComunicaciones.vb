@@ -159,7 +159,6 @@ Module ModComunicaciones
         ResTrama.Dato = 0
         ResTrama.Checksum = 0
 
-        Dim TmpString As String = ""
 
         If frmPrincipal.comActivo.IsOpen = False Then Return ResTrama
         If Trama.Length = 0 Then Return ResTrama
@@ -175,7 +174,6 @@ Module ModComunicaciones
 
             For Contador = 1 To MAX_REINTENTOS
 
-                TmpString = BitConverter.ToString(Trama)
 
                 Console.WriteLine("Enviando trama reintento: " & Contador)
 
@@ -200,7 +198,6 @@ Module ModComunicaciones
 
                 If Not timeout Then
                     iteraciones = 0
-                    TmpString = BitConverter.ToString(BrilaLor.VectorRes)
                     Console.WriteLine("Recibida trama")
 
                     'Esperar a tener la trama completa

@@ -434,7 +434,7 @@ Module ModLenguaje
                     ReDim Preserve Lista(intContador)
 
                     foundFile = System.IO.Path.GetFileNameWithoutExtension(foundFile)
-                    foundFile = foundFile.Substring(foundFile.LastIndexOf("\") + 1).ToString
+                    foundFile = foundFile.Substring(foundFile.LastIndexOf("\") + 1)
                     Lista(intContador) = foundFile
                     intContador += 1
 
@@ -448,7 +448,7 @@ Module ModLenguaje
                     ReDim Preserve Lista(intContador)
 
                     foundFile = System.IO.Path.GetFileNameWithoutExtension(foundFile)
-                    foundFile = foundFile.Substring(foundFile.LastIndexOf("\") + 1).ToString
+                    foundFile = foundFile.Substring(foundFile.LastIndexOf("\") + 1)
                     Lista(intContador) = foundFile
                     intContador += 1
 

@@ -95,7 +95,6 @@ Module ModPrincipal
     ''' with defaults, even those already read.
     ''' </summary>
     Public Sub LeerConfiguracionInicio()
-        Dim cadena As String
 
         'Lee la configuración de inicio del programa
         'Lee el puerto, fecha de fabricación, numero de fabricación, idioma
@@ -733,9 +732,7 @@ Module ModPrincipal
         Dim TramaR As TramaRecibida
         Dim TramaR2 As TramaRecibida
         Dim H As Byte 'puntero para recorrer el vector de visibilidad
-        Dim HH As Byte 'puntero para recorrer el vector de Maskcara
         Dim Cadena As String
-        Dim ValorVisibilidad As Integer
 
         Dim contadorerrores As Integer
         contadorerrores = 0
@@ -1490,7 +1487,6 @@ Module ModPrincipal
         Dim trama(7) As Byte        'trama que se envia a leer el soft
         Dim TramaR As TramaRecibida
         Dim i As Integer
-        Dim x As Byte 'Valor de escritura temporal de dato
         Dim ErroresLectura As Integer
         Dim DatosRecibidos() As Byte
 
@@ -1838,8 +1834,6 @@ Module ModPrincipal
 
         On Error GoTo L1
 
-        CalculoDecimal = (((DatosRecibidos(227) * 65536) + (DatosRecibidos(228) * 256) + (DatosRecibidos(229))) / CDbl(10000000))
-        CalculoDecimal = ((DatosRecibidos(225) * 256) + (DatosRecibidos(226)))
 
 
         frmPrincipal.txtIdentificadorPautas.Text = DatosRecibidos(230)
@@ -1887,7 +1881,6 @@ L1:
         Dim i As Integer
         Dim valor2 As Long
         Dim out As Decimal            'variable en la que se mete el valor en decimal del byte a enviar
-        Dim valor3 As Decimal
         Dim salida As Double
 
         Try
@@ -2300,11 +2293,7 @@ L1:
     ''' </summary>
     Public Function ComponerEnteroconBytes(ByVal byteH As Byte, ByVal byteL As Byte) As Integer
         'Función que devuelve la composicion de una variable entera a partir de sus dos enteros
-        Dim temp As Integer
-
-        temp = byteH * 256 + byteL
-
-        Return temp
+        Return byteH * 256 + byteL
     End Function
 
     ''' <summary>
@@ -2352,9 +2341,7 @@ L1:
     ''' </summary>
     Public Function ConvLuxAD(ByVal Luxes As Long) As Long
         Dim i As Integer
-        Dim Arriba As Integer
         Dim Abajo As Integer
-        Dim Proporcionn As Integer
         Dim Resultado As Long
 
 
@@ -2377,7 +2364,6 @@ L1:
 
                             If Lux(i) > Luxes Then
 
-                                Arriba = ConvertidorLuxFotodiodoHW3(i)
                                 Abajo = ConvertidorLuxFotodiodoHW3(i - 1)
 
                                 Exit For
@@ -2392,7 +2378,6 @@ L1:
 
                             If Lux(i) > Luxes Then
 
-                                Arriba = ConvertidorLux(i)
                                 Abajo = ConvertidorLux(i - 1)
 
                                 Exit For
@@ -2408,7 +2393,6 @@ L1:
 
                             If Lux(i) > Luxes Then
 
-                                Arriba = ConvertidorLuxFotocelulaFwx(i)
                                 Abajo = ConvertidorLuxFotocelulaFwx(i - 1)
 
                                 Exit For
@@ -2422,7 +2406,6 @@ L1:
 
                             If Lux(i) > Luxes Then
 
-                                Arriba = ConvertidorLuxFotocelula(i)
                                 Abajo = ConvertidorLuxFotocelula(i - 1)
 
                                 Exit For
@@ -2450,9 +2433,7 @@ L1:
     ''' </summary>
     Public Function ConvADLux(ByVal Ad As Long) As Long
         Dim i As Integer
-        Dim Arriba As Integer
         Dim Abajo As Integer
-        Dim Proporcionn As Integer
         Dim Resultado As Long
 
         ' A reading that no entry passes, such as 840 on the normal table or 442 on HW3, lies past
@@ -2469,7 +2450,6 @@ L1:
                     ' 874 at index 26 and gives Lux(25) = 110.
                     For i = 1 To 52
                         If ConvertidorLuxFotodiodoHW3(i) < Ad Then
-                            Arriba = Lux(i)
                             Abajo = Lux(i - 1)
                             Exit For
                         End If
@@ -2486,7 +2466,6 @@ L1:
                     ' 840 is the last ConvertidorLux entry, and 0 the first.
                     For i = 1 To 52
                         If ConvertidorLux(i) > Ad Then
-                            Arriba = Lux(i)
                             Abajo = Lux(i - 1)
                             Exit For
                         End If
@@ -2502,7 +2481,6 @@ L1:
                 If mvarTipoSensor = 1 Then
                     For i = 1 To 52
                         If ConvertidorLuxFotocelulaFwx(i) < Ad Then
-                            Arriba = Lux(i)
                             Abajo = Lux(i - 1)
                             Exit For
                         End If
@@ -2511,7 +2489,6 @@ L1:
                 Else
                     For i = 1 To 52
                         If ConvertidorLuxFotocelula(i) < Ad Then
-                            Arriba = Lux(i)
                             Abajo = Lux(i - 1)
                             Exit For
                         End If

@@ -264,7 +264,7 @@ Public Class frmPautas
                 ' A result of 6 counts as success. On any other result the byte is stored as 0 and
                 ' counted as a read error.
                 If Resultado.Resultado = CORRECTO Then
-                    Datos(i) = CInt(Resultado.Dato)
+                    Datos(i) = Resultado.Dato
                     Console.WriteLine("DatosModelo(" & i & ") = " & Datos(i))
                     frmPrincipal.lblEstadoComunicaciones.Text = mvarCadenasRecursos(8) & i
                     ' The check starts only above index 6, so i - 5 stays in range. Six zeros in a
@@ -390,7 +390,7 @@ Public Class frmPautas
                 Next
 
                 'Actualiza el grid
-                dgvPautas(0, l).Value = Format(CType(Total, Double) * 0.05, "#0.00")
+                dgvPautas(0, l).Value = Format(Total * 0.05, "#0.00")
                 ' The hidden column keeps the device line number so the Sort below can put rows in
                 ' device order.
                 dgvPautas("colNumDestello", l).Value = mvarNumDestello

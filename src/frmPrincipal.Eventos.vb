@@ -35,14 +35,14 @@ Partial Public Class frmPrincipal
          If _CheckInterrogar_0.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 0 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             ' Values are two bytes, high byte first. The high byte must be multiplied by 256
             ' before the low byte is added. Example: 1 and 50 give 306, and 306 / 26.14468085
             ' shows as 11.70.
             mvarDecimal *= 256
             VectorTransmision(5) = 1 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal += Respuesta.Dato
             mvarDecimal /= 26.14468085
             ' The "fixed" format shows two decimals.
             Me.txtVTensionBateria.Text = Format$(mvarDecimal, "fixed")
@@ -51,11 +51,11 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_1.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 2 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             mvarDecimal *= 256
             VectorTransmision(5) = 3 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal += Respuesta.Dato
             mvarDecimal /= FactorCorrienteCoronaLedMF12
             Me.txtVCorrienteLeds.Text = Format$(mvarDecimal, "fixed")
          End If
@@ -63,11 +63,11 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_2.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 4 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             mvarDecimal *= 256
             VectorTransmision(5) = 5 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal += Respuesta.Dato
             ' Example: bytes 3 and 232 give 1000, and 1000 / 166.6666667 shows as 6.00.
             mvarDecimal /= 166.6666667
             Me.txtVCorrientePanel.Text = Format$(mvarDecimal, "fixed")
@@ -91,7 +91,7 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_4.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 7 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarEntera = CLng(Respuesta.Dato)
+            mvarEntera = Respuesta.Dato
             ' Byte values above 128 are sign and magnitude: 133 gives -5, 128 gives 0, and 0 to
             ' 127 are shown unchanged. The same rule is used for parameters 8 and 9.
             Select Case mvarEntera
@@ -109,7 +109,7 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_5.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 8 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarEntera = CLng(Respuesta.Dato)
+            mvarEntera = Respuesta.Dato
             Select Case mvarEntera
                Case Is > 128
                   mvarEntera -= 128
@@ -123,8 +123,7 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_6.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 9 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarEntera = CLng(Respuesta.Dato)
-            VectorTransmision(5) = CByte(12)
+            mvarEntera = Respuesta.Dato
             Select Case mvarEntera
                Case Is > 128
                   mvarEntera -= 128
@@ -138,7 +137,7 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_7.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 10 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             ' The device value is shown as 100 minus itself, so 30 is shown as 70.
             Me.txtVPWMBateria.Text = Format$((100 - mvarDecimal), "#####0")
          End If
@@ -147,11 +146,11 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_8.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 11 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             mvarDecimal *= 256
             VectorTransmision(5) = 12 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal += Respuesta.Dato
             Me.txtVFaseAbsorcion.Text = Format$(mvarDecimal, "#####0")
          End If
 
@@ -159,7 +158,7 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_9.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 13 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             Me.txtVTemperatura.Text = Format$(mvarDecimal, "#####0")
          End If
 
@@ -168,11 +167,11 @@ Partial Public Class frmPrincipal
             ' Parameter 14 is not read. The requests jump from 13 to 15.
             VectorTransmision(5) = 15 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             mvarDecimal *= 256
             VectorTransmision(5) = 16 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal += Respuesta.Dato
             mvarDecimal /= FactorCorrienteCoronaLedMF12
             Me.txtVCorrienteLed.Text = Format$(mvarDecimal, "fixed")
          End If
@@ -180,18 +179,18 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_11.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 17 'Minutos de hibernacion alta y baja
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             mvarDecimal *= 256
             VectorTransmision(5) = 18 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += CDbl(Respuesta.Dato)
+            mvarDecimal += Respuesta.Dato
             Me.txtVMinutosHibernacion.Text = Format$(mvarDecimal, "#####0")
          End If
 
          If Me._CheckInterrogar_12.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 22 'pwm aplicado
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = CDbl(Respuesta.Dato)
+            mvarDecimal = Respuesta.Dato
             Me.txtVPWMAplicado.Text = Format$(mvarDecimal, "##0")
          End If
 
@@ -236,7 +235,7 @@ Partial Public Class frmPrincipal
          ' first reply whose result is not 6.
          For I = 0 To 246
             VectorTransmision(5) = CByte(I)
-            VectorTransmision(6) = CByte(0)
+            VectorTransmision(6) = 0
 
             RespuestaRecibida = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
 
@@ -303,8 +302,6 @@ Partial Public Class frmPrincipal
       Dim Reintentos As Integer
       Dim VectorRecepcion As Byte()
       Dim DatoRecepcion As Byte
-      Dim Word0 As Byte
-      Dim Word1 As Byte
 
       Dim FicheroProgramaDescarga As System.IO.FileStream = Nothing
 
@@ -312,7 +309,7 @@ Partial Public Class frmPrincipal
 
          VectorRecepcion = Nothing
 
-         LongitudPrograma = CLng(&H8000)
+         LongitudPrograma = &H8000
 
          DireccionInicio = 0
          LongitudBloque = 128
@@ -361,8 +358,6 @@ Partial Public Class frmPrincipal
 
          If InStr(StrRespuesta, "MF") = 0 Then GoTo Fin
 
-         Word0 = CByte(InStr("FM", StrRespuesta) + 2)
-         Word1 = CByte(InStr("FM", StrRespuesta) + 3)
 
          Call My.Application.DoEvents()
          ' The header is eight identifier bytes, three length bytes and three start address bytes.
@@ -442,7 +437,7 @@ Partial Public Class frmPrincipal
 
          ' The replies are ASCII control codes: 6 accepts, 18 repeats the block and 21 restarts
          ' from the first block.
-         Select Case CInt(DatoRecepcion)
+         Select Case DatoRecepcion
 
             Case 6
                lblEstadoComunicaciones.Text = mvarCadenasRecursos(235) & Ruta
@@ -478,7 +473,7 @@ PrimerBloque:
                   Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
                   DatoRecepcion = VectorRecepcion(0)
 
-                  Select Case CInt(DatoRecepcion)
+                  Select Case DatoRecepcion
 
                      Case 6
 
@@ -536,7 +531,7 @@ UltimoBloque:
                Call comActivo.Read(VectorRecepcion, 0, comActivo.BytesToRead)
                DatoRecepcion = VectorRecepcion(0)
 
-               Select Case CInt(DatoRecepcion)
+               Select Case DatoRecepcion
 
                   Case 6
 

@@ -128,7 +128,7 @@ Partial Public Class frmPrincipal
         End If
 
         nudAtenuacionNocturna.Text = CType(num(10), String)
-        nudMuestreoBateria.Value = CType(num(11), Decimal)
+        nudMuestreoBateria.Value = num(11)
 
 
         nudTiempoAbsorcion.Value = CType(CType(num(12), Double) * 256 + num(13), Decimal)
@@ -162,7 +162,7 @@ Partial Public Class frmPrincipal
         Valor = (CType(num(30), Double) * 256 + num(31)) / 26.14468085
         txtAutoDeteccion24V.Text = Format(Valor, "fixed")
 
-        nudTiempoPulsoSincro.Value = CType(num(32), Decimal)
+        nudTiempoPulsoSincro.Value = num(32)
 
         ' Sign and magnitude, not two's complement: bit 7 is the sign and bits 0-6 the size. For
         ' example, 133 gives -5 and 5 gives 5.
@@ -172,7 +172,7 @@ Partial Public Class frmPrincipal
             ' x - x - x equals -x, which negates the magnitude.
             tmp1 = tmp1 - tmp1 - tmp1
         End If
-        nudAjusteFinoTensionBateria.Value = CType(tmp1, Decimal)
+        nudAjusteFinoTensionBateria.Value = tmp1
 
         ' The panel current limit uses 158.4745785, while the live panel reading uses 166.6666667.
         ' For example, 1 and 100 give 356, which shows as about 2.25.
@@ -185,7 +185,7 @@ Partial Public Class frmPrincipal
         Valor = (num(38) * 256 + CType(num(39), Double)) / FactorCorrienteCoronaLedMF12
         txtMinConsumoLed.Text = Format(Valor, "fixed")
 
-        nudAlarmaTemperaturaMaxima.Value = CType(num(40), Decimal)
+        nudAlarmaTemperaturaMaxima.Value = num(40)
         nudTiempoAutoSleep.Value = CType(num(41) * 256 + CType(num(42), Double), Decimal)
         ' The file stores one less than the count shown, so byte 0 shows 1.
         nudNumeroDestellosaEjecutar.Value = CType(num(43) + 1, Decimal)
@@ -196,7 +196,7 @@ Partial Public Class frmPrincipal
         cmbLVD.SelectedIndex = CType(tmp1, Integer)
 
         '2.3.0
-        nudEscaneoInfrarojo.Value = CType(num(45), Decimal)
+        nudEscaneoInfrarojo.Value = num(45)
 
         '3.2.4 NUDPasswordInfrarojos
         nudPasswordInfrarojos.Value = CType(num(46) * 256 + CType(num(47), Double), Decimal)
@@ -206,7 +206,7 @@ Partial Public Class frmPrincipal
         ' Stored in tenths, so 45 shows as 4.5.
         txtHorasPicoDia.Text = Format(Valor, "#0.0")
 
-        nudPorcentajePWMResidual.Value = CType(num(49), Decimal)
+        nudPorcentajePWMResidual.Value = num(49)
 
         cmbTipoRegulacion.SelectedIndex = CType(num(50), Integer)
 
@@ -228,24 +228,24 @@ Partial Public Class frmPrincipal
         End Select
 
         nudDuracionTelemandoIRDA.Value = CType(((num(54) * 256) + num(55)), Decimal)
-        nudIntervaloWakeupBT.Value = CType(num(56), Decimal)
-        nudDuracionWakeupBT.Value = CType(num(57), Decimal)
+        nudIntervaloWakeupBT.Value = num(56)
+        nudDuracionWakeupBT.Value = num(57)
 
         If num(58) = 1 Then chkSincronismoGPS.CheckState = System.Windows.Forms.CheckState.Checked Else chkSincronismoGPS.CheckState = System.Windows.Forms.CheckState.Unchecked
         ' The handler is called directly with no sender or event arguments, so it must not depend
         ' on them.
         chkSincronismoGPS_CheckedChanged(Nothing, Nothing)
-        nudMaxGPSOn.Value = CType(num(59), Decimal)
+        nudMaxGPSOn.Value = num(59)
         nudMaxGPSOff.Value = CType(num(60) * 256 + CType(num(61), Long), Decimal)
-        nudMinSatelites.Value = CType(num(62), Decimal)
-        nudMinCalidadGPS.Value = CType(num(63), Decimal)
+        nudMinSatelites.Value = num(62)
+        nudMinCalidadGPS.Value = num(63)
 
         nudNumeroDestellosaEjecutar2.Value = CType(num(64) * 256 + CType(num(65), Long), Decimal)
 
-        nudOffsetSincronismoGPS.Value = CType(num(66), Decimal)
+        nudOffsetSincronismoGPS.Value = num(66)
 
         'Nocturnidad
-        nudNivelLuminosidad.Value = CType(num(67), Decimal)
+        nudNivelLuminosidad.Value = num(67)
 
         'Configuracion mensaje 21-6
         If num(68) = 1 Then chkEnableMensaje21.CheckState = System.Windows.Forms.CheckState.Checked Else chkEnableMensaje21.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -624,7 +624,7 @@ L1:
             'Tensión de bateria
             TramaLocal(5) = 0
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
-            valor = CType(tmp1.Dato, Double)
+            valor = tmp1.Dato
             valor = valor * 256
             TramaLocal(5) = 1
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
@@ -636,7 +636,7 @@ L1:
             'Corriente mecanismo
             TramaLocal(5) = 15
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
-            valor = CType(tmp1.Dato, Double)
+            valor = tmp1.Dato
             valor = valor * 256
             TramaLocal(5) = 16
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
@@ -649,7 +649,7 @@ L1:
             'Corriente Panel
             TramaLocal(5) = 4
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
-            valor = CType(tmp1.Dato, Double)
+            valor = tmp1.Dato
             valor = valor * 256
             TramaLocal(5) = 5
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
@@ -660,7 +660,7 @@ L1:
             'Lectura Temperatura
             TramaLocal(5) = 13
             tmp1 = EnviarTrama_esperarRespuesta(TramaLocal, 1)
-            valor = CType(tmp1.Dato, Double)
+            valor = tmp1.Dato
             ' Temperature is a single raw byte, shown without scaling.
             _Ttemperatura_1.Text = VB.Format(valor, "#####0")
 
