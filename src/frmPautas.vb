@@ -55,29 +55,29 @@ Public Class frmPautas
                 Exit Sub
             End If
 
-            Dim mvarCadena As String
-            Dim mvarCol As Integer
-            Dim mvarFila As Integer
+            Dim Cadena As String
+            Dim Col As Integer
+            Dim Fila As Integer
 
             Using Lector As StreamReader = New StreamReader(My.Application.Info.DirectoryPath & "\user.bin")
 
                 ' The file holds 192 lines, 6 rows of 32 values in row order, one value per line.
                 ' Fewer lines make ReadLine return Nothing and end in the error box, the file
                 ' closed.
-                For mvarFila = 0 To 5
-                    For mvarCol = 1 To 32
-                        mvarCadena = Lector.ReadLine
-                        If mvarCadena.Length = 0 Then mvarCadena = "0"
+                For Fila = 0 To 5
+                    For Col = 1 To 32
+                        Cadena = Lector.ReadLine
+                        If Cadena.Length = 0 Then Cadena = "0"
 
                         ' Only values above 0 and up to 510 are shown. Empty lines, zero, negative and
                         ' larger values load as blank cells.
-                        If CDec(mvarCadena) <= 0 Or CDec(mvarCadena) > 510 Then
-                            dgvPautas.Item(mvarCol, mvarFila).Value = ""
+                        If CDec(Cadena) <= 0 Or CDec(Cadena) > 510 Then
+                            dgvPautas.Item(Col, Fila).Value = ""
                         Else
-                            dgvPautas.Item(mvarCol, mvarFila).Value = Format(CDec(mvarCadena), "#0.00")
+                            dgvPautas.Item(Col, Fila).Value = Format(CDec(Cadena), "#0.00")
                         End If
-                    Next mvarCol
-                Next mvarFila
+                    Next Col
+                Next Fila
 
                 Lector.Close()
             End Using
@@ -98,17 +98,17 @@ Public Class frmPautas
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
         Try
             'Guardar pautas de destello en fichero
-            Dim mvarCol As Integer
-            Dim mvarFila As Integer
+            Dim Col As Integer
+            Dim Fila As Integer
             Using Escritor As StreamWriter = New StreamWriter(My.Application.Info.DirectoryPath & "\User.bin", False)
 
-                For mvarFila = 0 To 5
-                    For mvarCol = 1 To 32
+                For Fila = 0 To 5
+                    For Col = 1 To 32
                         ' A cell with no value yet, as when user.bin was missing, is saved as an
                         ' empty line, which loads back as a blank cell.
-                        Escritor.WriteLine(CStr(dgvPautas.Item(mvarCol, mvarFila).Value))
-                    Next mvarCol
-                Next mvarFila
+                        Escritor.WriteLine(CStr(dgvPautas.Item(Col, Fila).Value))
+                    Next Col
+                Next Fila
 
                 Escritor.Close()
             End Using
@@ -143,24 +143,24 @@ Public Class frmPautas
     Private Sub ActualizarSumaValores()
         Try
             'Calcular el total de las filas
-            Dim mvarCol As Byte
-            Dim mvarFila As Byte
-            Dim mvarTotalFila As Decimal
-            Dim mvarValorCelda As Decimal
+            Dim Col As Byte
+            Dim Fila As Byte
+            Dim TotalFila As Decimal
+            Dim ValorCelda As Decimal
 
-            For mvarFila = 0 To 5
-                mvarTotalFila = 0
+            For Fila = 0 To 5
+                TotalFila = 0
                 ' Blank or non-numeric cells are skipped. Numeric cells are reformatted to two
                 ' decimals, so 0.5, 1 and 0.25 give a total of 1.75.
-                For mvarCol = 1 To 31
-                    If IsNumeric(dgvPautas.Item(mvarCol, mvarFila).Value) = True Then
-                        mvarValorCelda = CDec(dgvPautas.Item(mvarCol, mvarFila).Value)
-                        mvarTotalFila = mvarTotalFila + mvarValorCelda
+                For Col = 1 To 31
+                    If IsNumeric(dgvPautas.Item(Col, Fila).Value) = True Then
+                        ValorCelda = CDec(dgvPautas.Item(Col, Fila).Value)
+                        TotalFila = TotalFila + ValorCelda
                         'Actualizar valor de la celda
-                        dgvPautas.Item(mvarCol, mvarFila).Value = Format(mvarValorCelda, "#0.00")
+                        dgvPautas.Item(Col, Fila).Value = Format(ValorCelda, "#0.00")
                     End If
                 Next
-                dgvPautas.Item(0, mvarFila).Value = Format(mvarTotalFila, "#0.00")
+                dgvPautas.Item(0, Fila).Value = Format(TotalFila, "#0.00")
             Next
 
         Catch ex As System.Exception
@@ -222,7 +222,7 @@ Public Class frmPautas
             Dim j As Integer
             Dim l As Integer
             Dim columna_numDestello As DataGridViewColumn
-            Dim mvarNumDestello As Byte
+            Dim NumDestello As Byte
             Dim col_Paso As Integer
             Dim pasos_cantidad As Integer
             Dim Resultado As TramaRecibida
@@ -253,7 +253,7 @@ Public Class frmPautas
                 Next
             Next
 
-            mvarNumDestello = 0
+            NumDestello = 0
             frmPrincipal.pbarEstadoComunicaciones.Visible = True
             frmPrincipal.pbarEstadoComunicaciones.Value = 0
             'Leer pautas del dispositivo (comando 3)
@@ -294,7 +294,7 @@ Public Class frmPautas
                 ' Each row in Datos is laid out as the line number, then the pair count, then
                 ' (light, dark) pairs in 0.05 s ticks. i is now the read pointer into that layout,
                 ' not an address.
-                mvarNumDestello = Datos(i)
+                NumDestello = Datos(i)
                 i = i + 1
                 aux_ciclos = Datos(i)
                 i = i + 1
@@ -393,7 +393,7 @@ Public Class frmPautas
                 dgvPautas(0, l).Value = Format(Total * 0.05, "#0.00")
                 ' The hidden column keeps the device line number so the Sort below can put rows in
                 ' device order.
-                dgvPautas("colNumDestello", l).Value = mvarNumDestello
+                dgvPautas("colNumDestello", l).Value = NumDestello
                 col_Paso = col_Paso + 2
                 ' Blanks the duration columns after the last decoded pair, up to column 31.
                 For columna As Integer = col_Paso To 31

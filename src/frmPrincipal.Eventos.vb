@@ -11,8 +11,8 @@ Partial Public Class frmPrincipal
 
       Dim VectorTransmision As Byte()
       Dim Respuesta As ModComunicaciones.TramaRecibida
-      Dim mvarEntera As Int64
-      Dim mvarDecimal As Double
+      Dim Entero As Int64
+      Dim Valor As Double
 
       Try
 
@@ -35,42 +35,42 @@ Partial Public Class frmPrincipal
          If _CheckInterrogar_0.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 0 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
+            Valor = Respuesta.Dato
             ' Values are two bytes, high byte first. The high byte must be multiplied by 256
             ' before the low byte is added. Example: 1 and 50 give 306, and 306 / 26.14468085
             ' shows as 11.70.
-            mvarDecimal *= 256
+            Valor *= 256
             VectorTransmision(5) = 1 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += Respuesta.Dato
-            mvarDecimal /= 26.14468085
+            Valor += Respuesta.Dato
+            Valor /= 26.14468085
             ' The "fixed" format shows two decimals.
-            Me.txtVTensionBateria.Text = Format$(mvarDecimal, "fixed")
+            Me.txtVTensionBateria.Text = Format$(Valor, "fixed")
          End If
 
          If Me._CheckInterrogar_1.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 2 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            mvarDecimal *= 256
+            Valor = Respuesta.Dato
+            Valor *= 256
             VectorTransmision(5) = 3 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += Respuesta.Dato
-            mvarDecimal /= FactorCorrienteCoronaLedMF12
-            Me.txtVCorrienteLeds.Text = Format$(mvarDecimal, "fixed")
+            Valor += Respuesta.Dato
+            Valor /= FactorCorrienteCoronaLedMF12
+            Me.txtVCorrienteLeds.Text = Format$(Valor, "fixed")
          End If
 
          If Me._CheckInterrogar_2.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 4 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            mvarDecimal *= 256
+            Valor = Respuesta.Dato
+            Valor *= 256
             VectorTransmision(5) = 5 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += Respuesta.Dato
+            Valor += Respuesta.Dato
             ' Example: bytes 3 and 232 give 1000, and 1000 / 166.6666667 shows as 6.00.
-            mvarDecimal /= 166.6666667
-            Me.txtVCorrientePanel.Text = Format$(mvarDecimal, "fixed")
+            Valor /= 166.6666667
+            Me.txtVCorrientePanel.Text = Format$(Valor, "fixed")
          End If
 
          If Me._CheckInterrogar_3.CheckState = CheckState.Checked Then
@@ -91,75 +91,75 @@ Partial Public Class frmPrincipal
          If Me._CheckInterrogar_4.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 7 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarEntera = Respuesta.Dato
+            Entero = Respuesta.Dato
             ' Byte values above 128 are sign and magnitude: 133 gives -5, 128 gives 0, and 0 to
             ' 127 are shown unchanged. The same rule is used for parameters 8 and 9.
-            Select Case mvarEntera
+            Select Case Entero
                Case Is > 128
-                  mvarEntera -= 128
-                  mvarEntera = -mvarEntera
-                  Me.txtVFormula1.Text = Format$(mvarEntera, "####0")
+                  Entero -= 128
+                  Entero = -Entero
+                  Me.txtVFormula1.Text = Format$(Entero, "####0")
                Case 128
-                  mvarEntera = 0
+                  Entero = 0
             End Select
-            Me.txtVFormula1.Text = Format$(mvarEntera, "####0")
+            Me.txtVFormula1.Text = Format$(Entero, "####0")
          End If
 
 
          If Me._CheckInterrogar_5.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 8 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarEntera = Respuesta.Dato
-            Select Case mvarEntera
+            Entero = Respuesta.Dato
+            Select Case Entero
                Case Is > 128
-                  mvarEntera -= 128
-                  mvarEntera = -mvarEntera
+                  Entero -= 128
+                  Entero = -Entero
                Case 128
-                  mvarEntera = 0
+                  Entero = 0
             End Select
-            Me.txtVFormula2.Text = Format$(mvarEntera, "####0")
+            Me.txtVFormula2.Text = Format$(Entero, "####0")
          End If
 
          If Me._CheckInterrogar_6.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 9 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarEntera = Respuesta.Dato
-            Select Case mvarEntera
+            Entero = Respuesta.Dato
+            Select Case Entero
                Case Is > 128
-                  mvarEntera -= 128
-                  mvarEntera = -mvarEntera
+                  Entero -= 128
+                  Entero = -Entero
                Case 128
-                  mvarEntera = 0
+                  Entero = 0
             End Select
-            Me.txtVFormula3.Text = Format$(mvarEntera, "####0")
+            Me.txtVFormula3.Text = Format$(Entero, "####0")
          End If
 
          If Me._CheckInterrogar_7.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 10 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
+            Valor = Respuesta.Dato
             ' The device value is shown as 100 minus itself, so 30 is shown as 70.
-            Me.txtVPWMBateria.Text = Format$((100 - mvarDecimal), "#####0")
+            Me.txtVPWMBateria.Text = Format$((100 - Valor), "#####0")
          End If
 
 
          If Me._CheckInterrogar_8.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 11 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            mvarDecimal *= 256
+            Valor = Respuesta.Dato
+            Valor *= 256
             VectorTransmision(5) = 12 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += Respuesta.Dato
-            Me.txtVFaseAbsorcion.Text = Format$(mvarDecimal, "#####0")
+            Valor += Respuesta.Dato
+            Me.txtVFaseAbsorcion.Text = Format$(Valor, "#####0")
          End If
 
 
          If Me._CheckInterrogar_9.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 13 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            Me.txtVTemperatura.Text = Format$(mvarDecimal, "#####0")
+            Valor = Respuesta.Dato
+            Me.txtVTemperatura.Text = Format$(Valor, "#####0")
          End If
 
 
@@ -167,31 +167,31 @@ Partial Public Class frmPrincipal
             ' Parameter 14 is not read. The requests jump from 13 to 15.
             VectorTransmision(5) = 15 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            mvarDecimal *= 256
+            Valor = Respuesta.Dato
+            Valor *= 256
             VectorTransmision(5) = 16 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += Respuesta.Dato
-            mvarDecimal /= FactorCorrienteCoronaLedMF12
-            Me.txtVCorrienteLed.Text = Format$(mvarDecimal, "fixed")
+            Valor += Respuesta.Dato
+            Valor /= FactorCorrienteCoronaLedMF12
+            Me.txtVCorrienteLed.Text = Format$(Valor, "fixed")
          End If
 
          If Me._CheckInterrogar_11.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 17 'Minutos de hibernacion alta y baja
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            mvarDecimal *= 256
+            Valor = Respuesta.Dato
+            Valor *= 256
             VectorTransmision(5) = 18 'parametro de solicitud
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal += Respuesta.Dato
-            Me.txtVMinutosHibernacion.Text = Format$(mvarDecimal, "#####0")
+            Valor += Respuesta.Dato
+            Me.txtVMinutosHibernacion.Text = Format$(Valor, "#####0")
          End If
 
          If Me._CheckInterrogar_12.CheckState = CheckState.Checked Then
             VectorTransmision(5) = 22 'pwm aplicado
             Respuesta = EnviarTrama_esperarRespuesta(VectorTransmision, 1)
-            mvarDecimal = Respuesta.Dato
-            Me.txtVPWMAplicado.Text = Format$(mvarDecimal, "##0")
+            Valor = Respuesta.Dato
+            Me.txtVPWMAplicado.Text = Format$(Valor, "##0")
          End If
 
          Call DesconectarCom()
