@@ -279,7 +279,7 @@ Public Class frmPautas
             Next
 
             DesconectarCom()
-            frmPrincipal.lblEstadoComunicaciones.Visible = False
+            frmPrincipal.lblEstadoComunicaciones.Text = ""
 
             If erroresLectura > 0 Then
                 Me.Cursor = Cursors.Default
@@ -579,7 +579,7 @@ Public Class frmPautas
             DesconectarCom()
 
             frmPrincipal.pbarEstadoComunicaciones.Visible = False
-            frmPrincipal.lblEstadoComunicaciones.Visible = False
+            frmPrincipal.lblEstadoComunicaciones.Text = ""
             Console.WriteLine("Escribimos ritmos con " & erroresEnvio & " errores")
 
             If erroresEnvio > 0 Then
@@ -593,7 +593,7 @@ Public Class frmPautas
             ' DesconectarCom call that the normal path makes.
             Me.Cursor = Cursors.Default
             frmPrincipal.pbarEstadoComunicaciones.Visible = False
-            frmPrincipal.lblEstadoComunicaciones.Visible = False
+            frmPrincipal.lblEstadoComunicaciones.Text = ""
 
             'Cerrar puerto de comunicaciones
             DesconectarCom()

@@ -100,5 +100,9 @@ Public Class PautasTests
         Assert.Equal({"15.00", "14.00", "1.00"}, Filas(Larga))
         Assert.Equal({"2.00", "0.50", "1.50"}, Filas(5))
         Assert.True(Larga < 5)
+        ' The main window's status label still shows what comes next.
+        Programa.Pulsar(Forms.frmPrincipal.btnForzarApagado)
+        Assert.True(Forms.frmPrincipal.lblEstadoComunicaciones.Visible)
+        Assert.Equal(BrilaLor.ModLenguaje.mvarCadenasRecursos(206), Forms.frmPrincipal.lblEstadoComunicaciones.Text)
     End Sub
 End Class
