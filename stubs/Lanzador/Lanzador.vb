@@ -8,7 +8,8 @@ Imports System.Reflection
 ''' - SerialPort never raises DataReceived: here it is raised, on the forms' thread, for each open
 '''   SerialPort of an open form while bytes wait in it.
 ''' - A NumericUpDown whose Text is set keeps its old Value, where Windows reads the new text on
-'''   the next use: here the text is read into Value as soon as it is set.
+'''   the next use: here a text the program sets is read into Value as soon as it is set. What the
+'''   user types into the field with the focus stays as typed, and Mono reads it when it is left.
 ''' Usage: mono Lanzador.exe Programa.exe [arguments]
 ''' </summary>
 Public Module Lanzador
@@ -67,7 +68,7 @@ Public Module Lanzador
     End Sub
 
     Private Sub TextoCambiado(ByVal sender As Object, ByVal e As EventArgs)
-        GetType(NumericUpDown).GetMethod("ValidateEditText", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sender, Nothing)
+        If Not DirectCast(sender, Control).ContainsFocus Then GetType(NumericUpDown).GetMethod("ValidateEditText", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(sender, Nothing)
     End Sub
 End Module
 
